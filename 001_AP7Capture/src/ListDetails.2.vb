@@ -6,7 +6,6 @@ Partial Public Class ListDetails
 
     Private WithEvents hostingForm As Form
 
-    Public Property IsUpdating As Boolean = False
     Dim refdb_cn As New OleDb.OleDbConnection
     Dim DataSet1 As New DataSet
     Private Sub ListDetails_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
@@ -77,9 +76,9 @@ Partial Public Class ListDetails
 
             ' An empty longitude entry clears long_nom in the current record rather than storing
             ' an empty string. This needs EstnsBindingSource to have a current record.
-            EstnsBindingSource.Current("long_nom") = Nothing
+            EstnsBindingSource.Current.long_nom = Nothing
         Else
-            EstnsBindingSource.Current("long_nom") = txtlong_nom.Text
+            EstnsBindingSource.Current.long_nom = txtlong_nom.Text
         End If
         ' If neither option is checked, the notice type keeps its earlier value. Typical is tested
         ' last, so "T" wins if both were ever checked.

@@ -179,7 +179,7 @@ Partial Public Class ListDetails
             DataGridView2.CurrentRow.Cells(0).Value = str_sat_name
             DataGridView2.CurrentRow.Cells(1).Value = str_beam_name
             DataGridView2.CurrentRow.Cells(2).Value = str_e_r
-            DataGridView2.CurrentRow.Cells(2).Value = tmp_gain
+            DataGridView2.CurrentRow.Cells(3).Value = tmp_gain
             DataGridView2.CurrentRow.Cells(4).Value = str_status
             DataGridView2.CurrentRow.Cells(5).Value = int_ant_id
             DataGridView2.CurrentRow.Cells(6).Value = int_gain
@@ -430,7 +430,7 @@ Partial Public Class ListDetails
         If Not IsNumeric(Me.DataGridView2.CurrentCell.Value) Then
             If Not (Me.DataGridView2.CurrentCell.Value Is Nothing) Then
 
-                If Me.DataGridView2.CurrentCell.Value.ToString <> "" Then
+                If Me.DataGridView2.CurrentCell.Value.ToString <> Me.DataGridView2.CurrentCell.Value.ToString.ToUpper Then
                     Me.DataGridView2.CurrentCell.Value = Me.DataGridView2.CurrentCell.Value.ToString.ToUpper
                 End If
             End If
@@ -489,7 +489,7 @@ Partial Public Class ListDetails
             er = CStr(Me.DataGridView2.CurrentRow.Cells(3).Value)
             acode = CInt(Me.DataGridView2.CurrentRow.Cells(15).Value)
             If Me.DataGridView2.RowCount > 1 Then
-                If AreBeamCharsdifferent(antid, emmpty, gain, er, acode, e.RowIndex) Then
+                If AreBeamCharsdifferent(antid, emmpty, er, gain, acode, e.RowIndex) Then
                     If emmpty = "E" Then
                         MessageBox.Show("Another row for Emitting Antenna " & antid & " exists with a different gain or antenna pattern.  " & vbCr & _
                       "Please ensure that the gain and antenna pattern for an antenna are the same.")

@@ -231,7 +231,7 @@ Partial Class ListDetails
         'EstnsBindingSource
         '
         Me.EstnsBindingSource.AllowNew = True
-        Me.EstnsBindingSource.DataSource = GetType(MiveLia.e_stns)
+        Me.EstnsBindingSource.DataSource = GetType(MiveLia.e_stn)
         '
         'Label17
         '
@@ -312,7 +312,7 @@ Partial Class ListDetails
         'EantElevsBindingSource
         '
         Me.EantElevsBindingSource.AllowNew = True
-        Me.EantElevsBindingSource.DataSource = GetType(MiveLia.e_ant_elevs)
+        Me.EantElevsBindingSource.DataSource = GetType(MiveLia.e_ant_elev)
         '
         'TitleLabel
         '
@@ -1040,7 +1040,7 @@ Partial Class ListDetails
         'EantsBindingSource
         '
         Me.EantsBindingSource.AllowNew = True
-        Me.EantsBindingSource.DataSource = GetType(MiveLia.e_ants)
+        Me.EantsBindingSource.DataSource = GetType(MiveLia.e_ant)
         '
         'DataGridView1
         '
@@ -1119,7 +1119,7 @@ Partial Class ListDetails
         'HorElevsBindingSource
         '
         Me.HorElevsBindingSource.AllowNew = True
-        Me.HorElevsBindingSource.DataSource = GetType(MiveLia.hor_elevs)
+        Me.HorElevsBindingSource.DataSource = GetType(MiveLia.hor_elev)
         '
         'cmbadm
         '

@@ -243,7 +243,7 @@ Partial Class SearchOnline
         '
         'EstnsBindingSource
         '
-        Me.EstnsBindingSource.DataSource = GetType(MiveLia.e_stns)
+        Me.EstnsBindingSource.DataSource = GetType(MiveLia.e_stn)
         '
         'lblselect
         '

@@ -554,7 +554,7 @@ Public Class e_antDataAccess
             bdwdth = Item.bdwdth
         End If
 
-        Dim noise_t = Item.noise_t
+        Dim noise_t As Object = Item.noise_t
         If noise_t Is Nothing Then
             noise_t = "NULL"
         End If

@@ -15,4 +15,8 @@ Public Class e_ant_elevs
         Return newItem
     End Function
 
+    Protected Overrides Function AddNewCore() As Object
+        Return AddNew()
+    End Function
+
 End Class

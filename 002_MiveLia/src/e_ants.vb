@@ -28,4 +28,8 @@ Public Class e_ants
         Return newItem
     End Function
 
+    Protected Overrides Function AddNewCore() As Object
+        Return AddNew()
+    End Function
+
 End Class

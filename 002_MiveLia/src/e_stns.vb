@@ -17,4 +17,9 @@ Public Class e_stns
     Public Sub New()
         MyBase.New()
     End Sub
+
+    Protected Overrides Function AddNewCore() As Object
+        Return AddNew()
+    End Function
+
 End Class

@@ -19,5 +19,8 @@ Public Class hor_elevs
         MyBase.New()
     End Sub
 
+    Protected Overrides Function AddNewCore() As Object
+        Return AddNew()
+    End Function
 
 End Class
