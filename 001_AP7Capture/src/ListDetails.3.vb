@@ -635,6 +635,9 @@ Partial Public Class ListDetails
         eantdataaccess._dbName = MainForm.dbname
         eantdataaccess.ntc_id = MainForm.ntc_id
 
+        ' Each grid goes back to its first row before its list is replaced: on Mono a grid left
+        ' past the end of a shorter new list throws.
+        EantsBindingSource.Position = 0
         EantsBindingSource.DataSource = eantdataaccess.SelectAll()
         EantsBindingSource.RaiseListChangedEvents = True
         EantsBindingSource.ResetBindings(True) 'Saturday
@@ -642,6 +645,7 @@ Partial Public Class ListDetails
         Dim HorElevdataaccess As New HorElevDataAccess
         HorElevdataaccess._dbName = MainForm.dbname
         HorElevdataaccess.ntc_id = MainForm.ntc_id
+        HorElevsBindingSource.Position = 0
         HorElevsBindingSource.DataSource = HorElevdataaccess.SelectAll()
         HorElevsBindingSource.RaiseListChangedEvents = True
         HorElevsBindingSource.ResetBindings(True) 'Saturday
@@ -657,6 +661,7 @@ Partial Public Class ListDetails
         Dim EantElevdataaccess As New EantElevDataAccess
         EantElevdataaccess._dbName = MainForm.dbname
         EantElevdataaccess.ntc_id = MainForm.ntc_id
+        EantElevsBindingSource.Position = 0
         EantElevsBindingSource.DataSource = EantElevdataaccess.SelectAll()
         EantElevsBindingSource.RaiseListChangedEvents = True
 

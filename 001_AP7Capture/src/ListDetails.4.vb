@@ -178,13 +178,13 @@ Partial Public Class ListDetails
         If Not str_sat_name = "" Then
             DataGridView2.CurrentRow.Cells(0).Value = str_sat_name
             DataGridView2.CurrentRow.Cells(1).Value = str_beam_name
-            DataGridView2.CurrentRow.Cells(2).Value = str_e_r
-            DataGridView2.CurrentRow.Cells(3).Value = tmp_gain
+            DataGridView2.CurrentRow.Cells(2).Value = AsNumber(str_e_r)
+            DataGridView2.CurrentRow.Cells(3).Value = AsNumber(tmp_gain)
             DataGridView2.CurrentRow.Cells(4).Value = str_status
             DataGridView2.CurrentRow.Cells(5).Value = int_ant_id
             DataGridView2.CurrentRow.Cells(6).Value = int_gain
             DataGridView2.CurrentRow.Cells(7).Value = int_acode
-            DataGridView2.CurrentRow.Cells(8).Value = tmp_acode
+            DataGridView2.CurrentRow.Cells(8).Value = AsNumber(tmp_acode)
             DataGridView2.CurrentRow.Cells(15).Value = lngRowId
         End If
 
@@ -194,6 +194,14 @@ Partial Public Class ListDetails
         End If
 
     End Sub
+    ''' <summary>
+    ''' Pasted text for a cell bound to a Single: the number, or Nothing for an empty field. On Mono
+    ''' a bound cell takes its value as given, with no conversion from text.
+    ''' </summary>
+    Private Function AsNumber(ByVal text As String) As Object
+        If text = "" Then Return Nothing
+        Return CSng(text)
+    End Function
     ''' <summary>
     ''' Pastes clipboard lines into DataGridView1, starting at the last selected row. That row must
     ''' exist, because GetLastRow returns -1 when nothing is selected. Each non-blank line needs at
@@ -236,7 +244,7 @@ Partial Public Class ListDetails
                 End If
                 DataGridView1.Rows(int_currentrow).Cells(1).Value = flt_azm_fr
                 DataGridView1.Rows(int_currentrow).Cells(2).Value = flt_elev_min
-                DataGridView1.Rows(int_currentrow).Cells(3).Value = str_ag
+                DataGridView1.Rows(int_currentrow).Cells(3).Value = AsNumber(str_ag)
 
                 int_currentrow = int_currentrow + 1
 
@@ -538,7 +546,7 @@ Partial Public Class ListDetails
             ' from cell 0. DeleteEantRows splits it back at the first character, so cell 1 must
             ' hold exactly one character.
             deletekey_eant(upbound) = CStr(Me.DataGridView2.CurrentRow.Cells(1).Value & Me.DataGridView2.CurrentRow.Cells(0).Value)
-            deletekey_grp(upbound) = CInt(Me.DataGridView2.CurrentRow.Cells(15).Value)
+            deletekey_grp(upbound) = CInt(Me.DataGridView2.CurrentRow.Cells(16).Value)
 
         End If
 
@@ -656,7 +664,7 @@ Partial Public Class ListDetails
     ''' <summary>
     ''' Pattern entries read as "code :: description". The trimmed text before "::" becomes the
     ''' code, so "12 :: text" gives "12". Empty text or text without "::" gives "0". The code goes
-    ''' to cell 15, the same cell the delete queue and the gain check read.
+    ''' to cell 15, the pattern_id cell that the gain check reads.
     ''' </summary>
     Private Sub cmbPatterns_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPatterns.SelectedValueChanged
 
@@ -670,7 +678,7 @@ Partial Public Class ListDetails
                 acode = Trim(Me.cmbPatterns.Text.Substring(0, intpos - 1))
             End If
         End If
-        Me.DataGridView2.CurrentRow.Cells(15).Value = acode
+        Me.DataGridView2.CurrentRow.Cells(15).Value = CInt(acode)
         Me.pnlpattern_lookup.Visible = False
         Me.cmbPatterns.Visible = False
         Me.DataGridView2.Refresh()

@@ -6,6 +6,9 @@ Public Class SearchOnline
         Searchstations._dbName = MainForm.dbname
         DataGridView1.Rows.Clear()
         My.Application.DoEvents()
+        ' The grid's row moves to the first one, which every list of stations has, before the list
+        ' is replaced: on Mono a grid left past the end of the new list throws.
+        EstnsBindingSource.Position = 0
         ' Loads stations from MainForm.dbname into the grid. A notice ID takes precedence: when
         ' that box holds text, the station name box is ignored and only one station is fetched.
         If SearchNtc_id.Text <> "" Then
@@ -54,7 +57,9 @@ Public Class SearchOnline
         Dim ID As Integer = DataGridView1.SelectedRows(0).Cells(0).Value
         Cursor.Current = Cursors.WaitCursor
         deletestn.ntc_id = ID
-        EstnsBindingSource.DataSource = deletestn.DeleteOne(EstnsBindingSource.Current)
+        Dim deleted As Object = deletestn.DeleteOne(EstnsBindingSource.Current)
+        EstnsBindingSource.Position = 0
+        EstnsBindingSource.DataSource = deleted
         ' Reloading afterwards makes the grid show what is left in the database.
         Loadestations()
         Cursor.Current = Cursors.Default

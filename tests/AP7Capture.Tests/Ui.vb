@@ -3,12 +3,13 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs test code on one thread with a message loop, which owns the program's default forms as
-''' the program's own UI thread does, and answers the modal boxes that the code opens: each box
-''' takes the next queued reply, and a message box with none left gets its first button.
+''' the program's own UI thread does; drives the display's mouse and keyboard with xdotool; and
+''' answers the modal boxes that the code opens: each box takes the next queued reply, and a
+''' message box with none left gets its first button.
 ''' </summary>
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly replies As New Queue(Of Func(Of Form, Boolean))
+    Private ReadOnly replies As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
     Private marshaller As Control
 
     Private Sub Start()
@@ -32,8 +33,16 @@ Public Module Ui
 
     Public Sub Run(ByVal action As Action)
         If marshaller Is Nothing Then Start()
+        If Not marshaller.InvokeRequired Then
+            action()
+            Return
+        End If
         Dim result As IAsyncResult = marshaller.BeginInvoke(action)
-        If Not result.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then Throw New TimeoutException("The UI thread did not finish.")
+        If Not result.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then
+            Process.Start("import", "-window root /tmp/timeout.png").WaitForExit()
+            Throw New TimeoutException("The UI thread did not finish.")
+        End If
+        replies.Clear()
         marshaller.EndInvoke(result)
     End Sub
 
@@ -47,71 +56,100 @@ Public Module Ui
         Next
     End Sub
 
+    Public Function Ask(Of T)(ByVal question As Func(Of T)) As T
+        Dim answer As T
+        Run(Sub() answer = question())
+        Return answer
+    End Function
+
+    ''' <summary>
+    ''' Runs xdotool, which drives the display's mouse and keyboard, from the test's thread while
+    ''' the UI thread's message loop handles what it sends, then waits for that loop to settle.
+    ''' </summary>
+    Public Sub Xdo(ByVal arguments As String)
+        Using xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+            xdotool.WaitForExit()
+        End Using
+        Thread.Sleep(150)
+        Run(AddressOf Pump)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a control. Mono gives no focus to a control that its container already holds as
+    ''' active, so the control is focused first, as it would be after a click elsewhere.
+    ''' </summary>
+    Public Sub ClickOn(ByVal control As Control, Optional ByVal x As Integer = -1, Optional ByVal y As Integer = -1)
+        Run(Sub() control.Focus())
+        Dim point As Point = Ask(Function() control.PointToScreen(New Point(If(x < 0, control.Width \ 2, x), If(y < 0, control.Height \ 2, y))))
+        Xdo("mousemove " & point.X & " " & point.Y & " click 1")
+    End Sub
+
+    ''' <summary>
+    ''' Types text and a Tab into a control, after a click on it, as a user does.
+    ''' </summary>
+    Public Sub TypeInto(ByVal control As Control, ByVal text As String)
+        ClickOn(control, 10)
+        Xdo("key ctrl+a")
+        Xdo("type --delay 20 -- """ & text & """")
+        Xdo("key Tab")
+    End Sub
+
+    ''' <summary>
+    ''' Types text and a Tab into a grid cell, after a click on the cell.
+    ''' </summary>
+    Public Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        Dim cell As Rectangle = Ask(Function() grid.GetCellDisplayRectangle(column, row, False))
+        ClickOn(grid, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2)
+        Xdo("type --delay 20 -- """ & text & """")
+        Xdo("key Tab")
+    End Sub
+
     ''' <summary>
     ''' The next message box gets the button of this text ("Yes", "No", "OK").
     ''' </summary>
     Public Sub Reply(ByVal button As String)
-        replies.Enqueue(Function(box) ClickBox(box, button))
+        replies.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(box) box.GetType().Name = "MessageBoxForm", Sub(box) ClickBox(box, button)))
     End Sub
 
     ''' <summary>
     ''' The next file dialog takes this file name and is confirmed.
     ''' </summary>
     Public Sub ReplyFile(ByVal dialog As FileDialog, ByVal path As String)
-        replies.Enqueue(
-            Function(box)
-                If box.GetType().Name <> "DialogForm" Then Return False
-                Dim nameBox = CType(Field(dialog, "fileNameComboBox"), ComboBox)
-                nameBox.Text = path
+        replies.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(box) box.GetType().Name = "DialogForm",
+            Sub(box)
+                CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = path
                 CType(Field(dialog, "openSaveButton"), Button).PerformClick()
-                Return True
-            End Function)
+            End Sub))
     End Sub
 
     ''' <summary>
     ''' The next modal form of this type is handed to the action, which closes it.
     ''' </summary>
     Public Sub ReplyForm(Of T As Form)(ByVal action As Action(Of T))
-        replies.Enqueue(
-            Function(box)
-                If Not TypeOf box Is T Then Return False
-                action(CType(box, T))
-                Return True
-            End Function)
-    End Sub
-
-    ''' <summary>
-    ''' Types text into a grid cell as a user does: the cell's editor takes the text, and leaving
-    ''' the edit parses it into the cell's value.
-    ''' </summary>
-    Public Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
-        grid.CurrentCell = grid.Rows(row).Cells(column)
-        grid.BeginEdit(True)
-        grid.EditingControl.Text = text
-        grid.EndEdit()
+        replies.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
+            Function(box) TypeOf box Is T, Sub(box) action(CType(box, T))))
     End Sub
 
     Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not box.Visible Then Continue For
-            If replies.Count > 0 AndAlso replies.Peek()(box) Then
-                replies.Dequeue()
+            If replies.Count > 0 AndAlso replies.Peek().Item1(box) Then
+                marshaller.BeginInvoke(replies.Dequeue().Item2, box)
                 Exit For
             ElseIf box.GetType().Name = "MessageBoxForm" Then
-                ClickBox(box, Nothing)
+                marshaller.BeginInvoke(New Action(Of Form, String)(AddressOf ClickBox), box, Nothing)
                 Exit For
             End If
         Next
     End Sub
 
-    Private Function ClickBox(ByVal box As Form, ByVal button As String) As Boolean
-        If box.GetType().Name <> "MessageBoxForm" Then Return False
+    Private Sub ClickBox(ByVal box As Form, ByVal button As String)
         Messages.Add(CStr(Field(box, "msgbox_text")))
         Dim buttons = CType(Field(box, "buttons"), Button()).Where(Function(b) b IsNot Nothing)
-        Dim target = buttons.FirstOrDefault(Function(b) button Is Nothing OrElse b.Text.Replace("&", "") = button)
-        target.PerformClick()
-        Return True
-    End Function
+        buttons.First(Function(b) button Is Nothing OrElse b.Text.Replace("&", "") = button).PerformClick()
+    End Sub
 
     Private Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim type As Type = target.GetType()
