@@ -305,7 +305,7 @@ Public Class ProgramTests
                    grid.CurrentCell = grid.Rows(1).Cells(0)
                    Dim deleting As New DataGridViewRowCancelEventArgs(grid.Rows(1))
                    Ui.Reply("Yes")
-                   GetType(DataGridView).GetMethod("OnUserDeletingRow", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {deleting})
+                   Ui.Raise(grid, "OnUserDeletingRow", deleting)
                    Assert.False(deleting.Cancel)
                    Ui.Reply("Yes")
                    Details.savebutton.PerformClick()
@@ -384,7 +384,7 @@ Public Class ProgramTests
         Dim grid As DataGridView = Details.DataGridView2
         Dim leaveRow As Action = Sub() Ui.Run(Sub()
                                                   grid.CurrentCell = grid.Rows(1).Cells(0)
-                                                  GetType(DataGridView).GetMethod("OnRowValidating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {New DataGridViewCellCancelEventArgs(0, 1)})
+                                                  Ui.Raise(grid, "OnRowValidating", New DataGridViewCellCancelEventArgs(0, 1))
                                               End Sub)
         leaveRow()
         Assert.Empty(Ui.Messages)
@@ -453,7 +453,7 @@ Public Class ProgramTests
         Assert.Equal({"BETA", "1"}, Ui.Ask(Function() {Details.Txtstn_name.Text, CStr(Details.HorElevsBindingSource.Count)}))
         Ui.Run(Sub()
                    Main.WindowState = FormWindowState.Minimized
-                   GetType(NotifyIcon).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.NotifyIcon1, {EventArgs.Empty})
+                   Ui.Raise(Main.NotifyIcon1, "OnClick", EventArgs.Empty)
                    Assert.Equal(FormWindowState.Normal, Main.WindowState)
                    Assert.True(Main.Visible)
                End Sub)

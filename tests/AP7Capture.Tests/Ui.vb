@@ -151,6 +151,14 @@ Public Module Ui
         buttons.First(Function(b) button Is Nothing OrElse b.Text.Replace("&", "") = button).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Raises a control's event through its protected On... method, for the events that Mono's
+    ''' controls never raise themselves.
+    ''' </summary>
+    Public Sub Raise(ByVal target As Object, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(target, {args})
+    End Sub
+
     Private Function Field(ByVal target As Object, ByVal name As String) As Object
         Dim type As Type = target.GetType()
         Do While type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing
