@@ -28,7 +28,7 @@ Public Module Ui
         thread.SetApartmentState(ApartmentState.STA)
         thread.IsBackground = True
         thread.Start()
-        ready.Wait()
+        If Not ready.Wait(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("The UI thread did not start.")
     End Sub
 
     Public Sub Run(ByVal action As Action)
@@ -39,7 +39,15 @@ Public Module Ui
         End If
         Dim result As IAsyncResult = marshaller.BeginInvoke(action)
         If Not result.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(60)) Then
-            Process.Start("import", "-window root /tmp/timeout.png").WaitForExit()
+            ' A box left open would hold every later test: close the modal ones, then fail.
+            marshaller.BeginInvoke(New Action(
+                Sub()
+                    For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                        box.Close()
+                    Next
+                End Sub))
+            result.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(10))
+            replies.Clear()
             Throw New TimeoutException("The UI thread did not finish.")
         End If
         replies.Clear()
@@ -68,7 +76,10 @@ Public Module Ui
     ''' </summary>
     Public Sub Xdo(ByVal arguments As String)
         Using xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
-            xdotool.WaitForExit()
+            If Not xdotool.WaitForExit(30000) Then
+                xdotool.Kill()
+                Throw New TimeoutException("xdotool " & arguments)
+            End If
         End Using
         Thread.Sleep(150)
         Run(AddressOf Pump)
