@@ -101,8 +101,7 @@ Public Module Ui
     Public Sub TypeInto(ByVal control As Control, ByVal text As String)
         ClickOn(control, 10)
         Xdo("key ctrl+a")
-        Xdo("type --delay 20 -- """ & text & """")
-        Xdo("key Tab")
+        TypeAndTab(text)
     End Sub
 
     ''' <summary>
@@ -111,6 +110,10 @@ Public Module Ui
     Public Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
         Dim cell As Rectangle = Ask(Function() grid.GetCellDisplayRectangle(column, row, False))
         ClickOn(grid, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2)
+        TypeAndTab(text)
+    End Sub
+
+    Private Sub TypeAndTab(ByVal text As String)
         Xdo("type --delay 20 -- """ & text & """")
         Xdo("key Tab")
     End Sub
