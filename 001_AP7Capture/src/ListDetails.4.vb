@@ -221,7 +221,7 @@ Partial Public Class ListDetails
         int_currentrow = Me.DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Selected)
         str_ag = ""
         strData = My.Computer.Clipboard.GetText
-        vRows = Split(strData, vbNewLine)
+        vRows = Split(Replace(strData, vbCrLf, vbLf), vbLf)
 
         vCells = Split(vRows(lngCell), vbTab)
 
@@ -276,7 +276,7 @@ Partial Public Class ListDetails
         rowCount = DataGridView3.CurrentRow.Index
 
         strData = My.Computer.Clipboard.GetText
-        vRows = Split(strData, vbNewLine)
+        vRows = Split(Replace(strData, vbCrLf, vbLf), vbLf)
 
         vCells = Split(vRows(lngCell), vbTab)
 

@@ -274,6 +274,7 @@ Public Class MainForm
         End Try
     End Sub
     Private Sub OpenDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDatabaseToolStripMenuItem.Click
+        openFileCaption = "Open SNS Database"
         OpenDatabase()
     End Sub
 

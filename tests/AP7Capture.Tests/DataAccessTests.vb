@@ -147,6 +147,7 @@ Public Class DataAccessTests
     <Fact>
     Public Sub ClassOfStationMustBeAnEarthStationClassOfTheReferenceDatabase()
         Assert.Equal("E", New RefDataValidation().StnClsType("EP "))
+        Assert.Equal("E", New RefDataValidation().StnClsType("ep"))
         Assert.Equal("", New RefDataValidation().StnClsType("SN"))
         Dim beam As e_ant = CType(New e_ants().AddNew(), e_ant)
         beam.stn_cls = "EP,ET,EC"

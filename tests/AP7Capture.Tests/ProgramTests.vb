@@ -105,12 +105,17 @@ Public Class ProgramTests
         Dim text As String = Db.NewName() & ".mdb"
         IO.File.WriteAllText(text, "This is a text file and not a database, long enough to have a header.")
         Dim missing As String = Db.NewName() & ".mdb"
+        Db.AddStation(file, "ALPHA")
         Ui.Run(Sub()
                    Main.Show()
+                   Ui.ReplyFile(Main.OpenFileDialog1, Db.NewName())
+                   List.btnNew_mdb.PerformClick()
                    Ui.ReplyFile(Main.OpenFileDialog1, file)
                    Main.OpenDatabaseToolStripMenuItem.PerformClick()
                    Assert.Equal(file, Main.lbldbname.Text)
                    Assert.True(List.btndetails.Visible)
+                   List.SearchButton.PerformClick()
+                   Assert.Equal("1 earth station found.", List.lblresults.Text)
                    Ui.ReplyFile(Main.OpenFileDialog1, version7)
                    List.btnopen_mdb.PerformClick()
                    Ui.ReplyFile(Main.OpenFileDialog1, text)
@@ -434,6 +439,17 @@ Public Class ProgramTests
                End Sub)
         Assert.Equal("10.0|2.5|1.5", Cells(Details.DataGridView1, 0, 1, 2, 3))
         Assert.Equal("20.0|3.0|", Cells(Details.DataGridView1, 1, 1, 2, 3))
+        Ui.Run(Sub()
+                   Details.DataGridView1.Rows(0).Selected = True
+                   Details.DataGridView1.Rows(1).Selected = True
+                   Main.CopyToolStripMenuItem.PerformClick()
+                   Assert.Contains("1.5" & vbLf & "2" & vbTab, Clipboard.GetText())
+                   Details.DataGridView1.ClearSelection()
+                   Details.DataGridView1.Rows(1).Selected = True
+                   Main.PasteToolStripMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal("10.0|2.5|1.5", Cells(Details.DataGridView1, 1, 1, 2, 3))
+        Assert.Equal("20.0|3.0|", Cells(Details.DataGridView1, 2, 1, 2, 3))
     End Sub
 
     <Fact>
