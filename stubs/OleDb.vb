@@ -124,6 +124,10 @@ Namespace Global.System.Data.OleDb
         Public Function GetValue(ByVal ordinal As Integer) As Object
             Return reader.GetValue(ordinal)
         End Function
+
+        Public Sub Close()
+            reader.Close()
+        End Sub
     End Class
 
     Public Class OleDbDataAdapter

@@ -31,6 +31,7 @@ Public Class Dialog1
             ' Saving into the current database never keeps the source notice id; choosing another
             ' database turns it on by default.
             chkkeepntc_id.Checked = False
+            chkkeepntc_id.Visible = False
             Btnbrowse.Visible = False
 
         End If
@@ -67,10 +68,10 @@ Public Class Dialog1
     End Sub
 
     Private Sub Btnbrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btnbrowse.Click
-        txtmdb.Text = GetWhatIfDbName()
-        ' On cancel or declined creation the text box is cleared, but the previously chosen target
-        ' is kept.
-        If txtmdb.Text <> "" Then
+        Dim filnam As String = GetWhatIfDbName()
+        ' On cancel or declined creation the text box and the previously chosen target are kept.
+        If filnam <> "" Then
+            txtmdb.Text = filnam
             MainForm.clonemdb = txtmdb.Text
         End If
     End Sub
@@ -102,7 +103,7 @@ Public Class Dialog1
                 If MessageBox.Show("This file does not exist." & _
                   Chr(13) & "Do you want to create it ?", " Sns database ", _
                  MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                    MainForm.CreateNewMdb(filnam)
+                    If Not MainForm.CreateNewMdb(filnam) Then filnam = ""
 
                 Else
                     ' Declining creation returns an empty name, which the caller treats as no
@@ -128,9 +129,9 @@ Public Class Dialog1
 
 
         If txtmdb.Text = "" Then Exit Sub
-        ' Any name containing ".mdb" anywhere is left as it is; otherwise the extension is
-        ' appended, so "sat" becomes "sat.mdb".
-        If InStr(txtmdb.Text, ".mdb") <> 0 Then
+        ' Any name containing ".mdb" anywhere, in any case, is left as it is; otherwise the
+        ' extension is appended, so "sat" becomes "sat.mdb".
+        If InStr(1, txtmdb.Text, ".mdb", CompareMethod.Text) <> 0 Then
         Else
             txtmdb.Text = txtmdb.Text & ".mdb"
         End If
@@ -140,7 +141,10 @@ Public Class Dialog1
             If MessageBox.Show("This file does not exist." & _
               Chr(13) & "Do you want to create it ?", " Sns database ", _
              MessageBoxButtons.YesNo) = DialogResult.Yes Then
-                MainForm.CreateNewMdb(filnam)
+                If Not MainForm.CreateNewMdb(filnam) Then
+                    filnam = ""
+                    txtmdb.Text = ""
+                End If
 
             Else
                 ' Clearing both values means a later OK passes an empty target.

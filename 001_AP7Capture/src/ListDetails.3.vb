@@ -31,6 +31,7 @@ Partial Public Class ListDetails
                     & eStnData.GetValue(8) & " ctry:" & eStnData.GetValue(9))
 
         Loop
+        eStnData.Close()
 
     End Sub
     Private Sub LoadAdmCombo()
@@ -49,6 +50,7 @@ Partial Public Class ListDetails
             cmbadm.Items.Add(admData.GetValue(0))
 
         Loop
+        admData.Close()
 
     End Sub
     Private Sub LoadCtryCombo()
@@ -67,6 +69,7 @@ Partial Public Class ListDetails
             cmbctry.Items.Add(ctryData.GetValue(0))
 
         Loop
+        ctryData.Close()
 
     End Sub
     Private Sub OpenAccessCn(ByVal AccessDB As String)
@@ -122,6 +125,7 @@ Partial Public Class ListDetails
         Do While satNameData.Read() = True
             cmbsat_name.Items.Add(satNameData.GetValue(0) & " ::nom long:" & satNameData.GetValue(1))
         Loop
+        satNameData.Close()
 
     End Sub
 
@@ -159,6 +163,7 @@ Partial Public Class ListDetails
         Do While azm_rcpData.Read() = True
             cmbPatterns.Items.Add(azm_rcpData.GetValue(0) & " :: " & azm_rcpData.GetValue(1) & " ::coefa " & azm_rcpData.GetValue(2) & " ::coefb " & azm_rcpData.GetValue(3) & " ::coefc " & azm_rcpData.GetValue(4) & " ::coefd " & azm_rcpData.GetValue(5) & " ::phi1 " & azm_rcpData.GetValue(6))
         Loop
+        azm_rcpData.Close()
 
 
     End Sub
@@ -276,7 +281,7 @@ Partial Public Class ListDetails
             If Dir(thefilename) = "" Then
                 If MessageBox.Show("This file does not exist." & Chr(13) & "Do you want to create it ?", " Sns database ", MessageBoxButtons.YesNo) = _
                 Windows.Forms.DialogResult.Yes Then
-                    MainForm.CreateNewMdb(thefilename) 'make a "empty" new database
+                    If Not MainForm.CreateNewMdb(thefilename) Then thefilename = "" 'make a "empty" new database
                 Else
                     ' Declining returns "", which means no file was chosen.
                     thefilename = ""
@@ -324,8 +329,9 @@ Partial Public Class ListDetails
         End If
 
         ' InStr returns 0 when ".mdb" is absent, so a bare name such as "study" becomes
-        ' "study.mdb". Any name that already contains ".mdb" anywhere is left unchanged.
-        If InStr(thedbname, ".mdb") = 0 Then
+        ' "study.mdb". Any name that already contains ".mdb" anywhere, in any case, is left
+        ' unchanged.
+        If InStr(1, thedbname, ".mdb", CompareMethod.Text) = 0 Then
             thedbname = thedbname & ".mdb"
         Else
             'do nothing

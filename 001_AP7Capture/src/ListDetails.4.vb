@@ -82,7 +82,7 @@ Partial Public Class ListDetails
         If Not orgiValue = "" Then
             intPos = InStr(orgiValue, vbTab)
             If intPos = 0 Then
-                int_ant_id = ""
+                int_ant_id = 0
             Else
                 int_ant_id = Trim(orgiValue.Substring(0, intPos - 1))
                 orgiValue = orgiValue.Substring(intPos)
@@ -584,7 +584,7 @@ Partial Public Class ListDetails
                     Exit Sub
                 End If
 
-                If DataGridView1.CurrentRow.ErrorText = "" Then
+                If DataGridView1.CurrentCell.ErrorText = "" Then
                     HorElevsBindingSource.AllowNew = True
                 End If
             Else

@@ -63,7 +63,9 @@ Partial Public Class ListDetails
                     ' Worked example: "012E30-15lat..." gives degrees "012", hemisphere E, minutes
                     ' "30" and seconds "15". The seconds lie between the dash and "lat".
                     length = InStr(str, "-")
-                    txtlong_min.Text = str.Substring(0, length - 1)
+                    If length > 0 Then
+                        txtlong_min.Text = str.Substring(0, length - 1)
+                    End If
                     idx = InStr(str, "lat")
                     If idx > 0 Then
                         txtlong_sec.Text = str.Substring(length, idx - 1 - length)
@@ -95,7 +97,7 @@ Partial Public Class ListDetails
                     str = str.Substring(length)
                     idx = InStr(str, "ctry")
                     If idx > 0 Then
-                        txtlat_sec.Text = str.Substring(0, length - 1)
+                        txtlat_sec.Text = Trim(str.Substring(0, idx - 1))
                         str = str.Substring(idx + 4)
                         cmbctry.Text = Trim(str)
                     End If

@@ -251,14 +251,14 @@ Public Class MainForm
 #End Region
 
     ''' <summary>
-    ''' Any name that contains ".mdb" anywhere is kept unchanged, so "x.mdb.bak" gets no extension
-    ''' added. Copy failures are shown to the user but not passed on, so callers go on with the name
-    ''' they gave.
+    ''' Any name that contains ".mdb" anywhere, in any case, is kept unchanged, so "x.mdb.bak" gets
+    ''' no extension added. A copy failure is shown to the user and gives False, so that callers
+    ''' drop the name they gave.
     ''' </summary>
-    Public Sub CreateNewMdb(ByVal newdbname As String)
+    Public Function CreateNewMdb(ByVal newdbname As String) As Boolean
         Dim ms As String
         ' determine if a file has an .mdb extension
-        If InStr(newdbname, ".mdb") <> 0 Then
+        If InStr(1, newdbname, ".mdb", CompareMethod.Text) <> 0 Then
             ' then its ok.
         Else
             ' add the file extension
@@ -271,8 +271,10 @@ Public Class MainForm
             FileCopy(ms, newdbname)
         Catch ex As Exception
             MessageBox.Show("Failed creating new database: " & newdbname & ControlChars.NewLine & ex.Message)
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
     Private Sub OpenDatabaseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDatabaseToolStripMenuItem.Click
         openFileCaption = "Open SNS Database"
         OpenDatabase()
@@ -297,11 +299,11 @@ Public Class MainForm
         ' then offer to create.
         OpenFileDialog1.CheckFileExists = False
 
-        ' On Cancel, _dbname keeps the database already open, and the steps below run again on
-        ' that name.
+        ' On Cancel, nothing is done and _dbname keeps the database already open.
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             _dbname = OpenFileDialog1.FileName.ToString
-
+        Else
+            Return
         End If
 
         ' Only this exact caption selects create mode. Any other caption, including an empty one,
@@ -311,7 +313,7 @@ Public Class MainForm
                 If Dir(_dbname) = "" Then
 
                     'there is not a file of that name so create a new database
-                    CreateNewMdb(_dbname)
+                    If Not CreateNewMdb(_dbname) Then _dbname = ""
                 Else
                     If MessageBox.Show("This file already exists." & ControlChars.Cr & _
                         "Do you want to replace it ?", " Sns database ", _
@@ -320,7 +322,7 @@ Public Class MainForm
                         Kill(_dbname)
                         ' The old file is deleted before the copy, so if the copy fails the old
                         ' file is gone.
-                        CreateNewMdb(_dbname)
+                        If Not CreateNewMdb(_dbname) Then _dbname = ""
                     Else
                         ' Clearing the name skips the open below.
                         ' NewEarthStationDatabaseToolStripMenuItem_Click checks dbname for this.
@@ -337,7 +339,7 @@ Public Class MainForm
                     If MessageBox.Show("This file does not exist." & ControlChars.Cr & _
                           "Do you want to create it ?", " Sns database ", _
                           MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        CreateNewMdb(_dbname)
+                        If Not CreateNewMdb(_dbname) Then _dbname = ""
                     Else
                         _dbname = ""
                     End If
@@ -351,16 +353,18 @@ Public Class MainForm
             Dim bOK As Boolean
             Dim mdbofLecture As New AP7InputDataAccess
             mdbofLecture._dbName = _dbname
-            ' On the early returns below, _dbname stays set and lbldbname already shows the new
-            ' name.
+            ' On the early returns below, _dbname is cleared as when the user declines, so callers
+            ' go no further, while lbldbname already shows the new name.
             Try
                 bOK = mdbofLecture.ValidateDBVersion()
             Catch ex As Exception
                 MessageBox.Show("Failed retrieving version number  " & ex.Message)
+                _dbname = ""
                 Return
             End Try
             If bOK = False Then
                 MsgBox("This is not a Version 8 Database.  Please convert it to version 8 using SRSConvert7to8.", MsgBoxStyle.Information)
+                _dbname = ""
                 Return
             End If
 

@@ -11,10 +11,10 @@ Public Class SearchOnline
         EstnsBindingSource.Position = 0
         ' Loads stations from MainForm.dbname into the grid. A notice ID takes precedence: when
         ' that box holds text, the station name box is ignored and only one station is fetched.
-        If SearchNtc_id.Text <> "" Then
-            ' The box must hold a whole number, since CLng raises an exception on other text. The
-            ' value is also stored on MainForm for later steps.
-            MainForm.ntc_id = CLng(SearchNtc_id.Text)
+        If SearchNtc_id.Text.Trim() <> "" Then
+            ' Val reads the number the text starts with, and text without one as 0, which no
+            ' station has. The value is also stored on MainForm for later steps.
+            MainForm.ntc_id = Val(SearchNtc_id.Text)
             Searchstations.ntc_id = MainForm.ntc_id
 
             EstnsBindingSource.DataSource = Searchstations.SelectOne()
@@ -141,8 +141,8 @@ Public Class SearchOnline
 
     Private Sub DataGridView1_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DataGridView1.UserDeletingRow
         Dim deletestn As AP7InputDataAccess = New AP7InputDataAccess
-        Dim ID As Integer = DataGridView1.SelectedRows(0).Cells(0).Value
-        Dim strstn As String = DataGridView1.SelectedRows(0).Cells(1).Value
+        Dim ID As Integer = e.Row.Cells(0).Value
+        Dim strstn As String = e.Row.Cells(1).Value
         deletestn._dbName = MainForm.dbname
         Dim Result As DialogResult = MessageBox.Show("Are you sure you want to delete Notice id " & ID & " Earth Station  " & Trim(strstn) & "?", "Delete Dialog", MessageBoxButtons.YesNo)
         If (Result = DialogResult.No) Then
@@ -151,13 +151,13 @@ Public Class SearchOnline
             e.Cancel = True
         Else
             Cursor.Current = Cursors.WaitCursor
-            deletestn.DeleteOne(EstnsBindingSource.Current)
+            deletestn.DeleteOne(e.Row.DataBoundItem)
             Cursor.Current = Cursors.Default
         End If
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        If DataGridView1.RowCount > 0 Then
+        If DataGridView1.SelectedRows.Count > 0 Then
             Dim ID As Integer = DataGridView1.SelectedRows(0).Cells(0).Value
             Dim strstn As String = DataGridView1.SelectedRows(0).Cells(1).Value
             Dim Result As DialogResult = MessageBox.Show("Are you sure you want to delete Notice id " & ID & " Earth Station  " & Trim(strstn) & "?", "Delete Dialog", MessageBoxButtons.YesNo)
@@ -197,8 +197,8 @@ Public Class SearchOnline
     Private Sub btnNew_mdb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew_mdb.Click
         MainForm.openFileCaption = "Create new SNS Database"
         MainForm.OpenDatabase()
-        ' Going on only when a database file now exists means a cancelled dialog leaves the panel
-        ' as it was.
+        ' Going on only when a database file now exists means a cancelled dialog with no database
+        ' open leaves the panel as it was.
         If (MainForm.dbname <> "" And FileIO.FileSystem.FileExists(MainForm.dbname) = True) Then
             MainForm.whatifstudy = False
             MainForm.newEstn = True

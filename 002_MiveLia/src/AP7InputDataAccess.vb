@@ -85,13 +85,16 @@ Public Class AP7InputDataAccess
         End With
         thedal = New msAccessDal
         thedal.OpenConnection(_dbName)
-        'Run command and return a dataset with the results
-        thedataset = thedal.ExecuteQuery(thecommand, _dbName)
-        thedal.CloseConnection()
+        Try
+            'Run command and return a dataset with the results
+            thedataset = thedal.ExecuteQuery(thecommand, _dbName)
+        Finally
+            thedal.CloseConnection()
+        End Try
 
-        thed_rcv = Today
         For Each ntcrow In thedataset.Tables(0).Rows
             If ntcrow.Item("d_rcv") Is System.DBNull.Value Then
+                thed_rcv = Today
             Else
                 thed_rcv = CType(ntcrow.Item("d_rcv"), Date)
             End If
@@ -289,11 +292,12 @@ Public Class AP7InputDataAccess
 
         For Each myitem As e_stn In Items
             If myitem.EntityState = e_stn.EntityStateEnum.Modified Then
-                UpdateOne(myitem, mydal)
+                ret = UpdateOne(myitem, mydal)
             ElseIf myitem.EntityState = e_stn.EntityStateEnum.Added Then
-                InsertOne(myitem, mydal)
+                ret = InsertOne(myitem, mydal)
             End If
         Next
+        mydal.CloseConnection()
 
         Return ret
     End Function
@@ -304,8 +308,9 @@ Public Class AP7InputDataAccess
         mydal.OpenConnection(_dbName)
 
         For Each myitem As e_stn In Items
-            InsertOne(myitem, mydal)
+            ret = InsertOne(myitem, mydal)
         Next
+        mydal.CloseConnection()
 
         Return ret
     End Function
@@ -440,8 +445,11 @@ Public Class AP7InputDataAccess
         End Try
 
         comm = "select version_no from srs_ooak"
-        vers_no = CInt(thedal.ExecuteScalarCommand(comm))
-        thedal.CloseConnection()
+        Try
+            vers_no = CInt(thedal.ExecuteScalarCommand(comm))
+        Finally
+            thedal.CloseConnection()
+        End Try
         If vers_no = 8 Then
             ret = True
         Else
@@ -600,7 +608,7 @@ Public Class AP7InputDataAccess
         ret = mydal.ExecuteNonQuery(comm)
 
         mydal.CloseConnection()
-
+        Return ret
     End Function
 
     Private Sub MoveDatatoStringVariables(Item As e_stn)

@@ -93,10 +93,13 @@ Public Class AntPatternDataAccess
         _refdbName = GetrefdbName()
         'open connection to database before fetching data
         MyDal.OpenConnection(_refdbName)
-        'Execute the database query and populate the dataset object with the data returned from the dB
-        MyDs = MyDal.ExecuteQuery(MyCommand, _refdbName)
-        'close the database connection
-        MyDal.CloseConnection()
+        Try
+            'Execute the database query and populate the dataset object with the data returned from the dB
+            MyDs = MyDal.ExecuteQuery(MyCommand, _refdbName)
+        Finally
+            'close the database connection
+            MyDal.CloseConnection()
+        End Try
 
         'For each row returning populate Antpattern instance and add to antpattern collection
         For Each MyRow As DataRow In MyDs.Tables(0).Rows
@@ -161,10 +164,13 @@ Public Class AntPatternDataAccess
         _refdbName = GetrefdbName()
         'open connection to database before fetching data
         MyDal.OpenConnection(_refdbName)
-        'Execute the database query and populate the dataset object with the data returned from the dB
-        MyDs = MyDal.ExecuteQuery(MyCommand, _refdbName)
-        'close the database connection
-        MyDal.CloseConnection()
+        Try
+            'Execute the database query and populate the dataset object with the data returned from the dB
+            MyDs = MyDal.ExecuteQuery(MyCommand, _refdbName)
+        Finally
+            'close the database connection
+            MyDal.CloseConnection()
+        End Try
 
         For Each MyRow As DataRow In MyDs.Tables(0).Rows
             Dim coefa As Object

@@ -67,8 +67,9 @@ Public Class EantElevDataAccess
         Dim myCommand As New OleDb.OleDbCommand
         With myCommand
             .CommandType = CommandType.Text
+            ' The row is the one of this azimuth, which the grid keeps unique within a notice.
             .CommandText = "update e_ant_elev set azm = " & l_azm & ", elev_ang = " & l_elev_ang _
-                & " where ntc_id = " & _ntc_id
+                & " where ntc_id = " & _ntc_id & " and azm = " & l_azm
         End With
         Dim output As Boolean = mydal.ExecuteNonQuery(myCommand)
         Return output

@@ -60,8 +60,8 @@ Public Class HorElevDataAccess
     End Function
 
     ''' <summary>
-    ''' Writes these values to every row of the notice, because the where clause matches ntc_id
-    ''' only. It uses this class's ntc_id, not Item.ntc_id.
+    ''' Writes these values to the notice's row of the same azimuth, which the grid keeps unique
+    ''' within a notice. It uses this class's ntc_id, not Item.ntc_id.
     ''' </summary>
     Public Function UpdateOne(ByVal Item As hor_elev, ByVal mydal As msAccessDal) As Boolean
 
@@ -95,7 +95,7 @@ Public Class HorElevDataAccess
             .CommandText = "update hor_elev set azm = " & azm _
                 & ", elev_ang = " & elev_ang _
                 & ", hor_dist = " & hor_dist _
-                & " where ntc_id = " & _ntc_id
+                & " where ntc_id = " & _ntc_id & " and azm = " & azm
         End With
 
 

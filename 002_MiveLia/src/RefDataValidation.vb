@@ -28,8 +28,11 @@ Public Class RefDataValidation
         mydal.OpenConnection(_refdbName)
 
         Dim myData As DataSet
-        myData = mydal.ExecuteQuery(mycommand, _refdbName)
-        mydal.CloseConnection()
+        Try
+            myData = mydal.ExecuteQuery(mycommand, _refdbName)
+        Finally
+            mydal.CloseConnection()
+        End Try
 
         Dim stn_type As String = ""
         'can return only 1 row

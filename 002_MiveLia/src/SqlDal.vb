@@ -18,8 +18,11 @@ Public Class SqlDal
 
         Dim myDataAdapter As New SqlDataAdapter(CommandToExecute)
         myConnection.Open()
-        myDataAdapter.Fill(myDataSet)
-        myConnection.Close()
+        Try
+            myDataAdapter.Fill(myDataSet)
+        Finally
+            myConnection.Close()
+        End Try
         Return myDataSet
     End Function
     Public Function ExecuteNonQuery(ByVal CommandToExecute As SqlCommand) As Boolean
@@ -33,10 +36,12 @@ Public Class SqlDal
         myConnection.Open()
 
         Dim recordCount As Boolean
-        ' True when at least one row was affected; the count itself is lost.
-        recordCount = Convert.ToBoolean(CommandToExecute.ExecuteNonQuery())
-
-        myConnection.Close()
+        Try
+            ' True when at least one row was affected; the count itself is lost.
+            recordCount = Convert.ToBoolean(CommandToExecute.ExecuteNonQuery())
+        Finally
+            myConnection.Close()
+        End Try
         Return recordCount
     End Function
 End Class

@@ -292,16 +292,16 @@ Public Class e_ant
                 If _emi_rcp = "E" Then
                     Throw New Exception("Noise temperature not valid for emitting antenna")
                 End If
-                DataStateChanged(EntityStateEnum.Modified, "noise_t")
-                _noise_t = Value
 
                 'handle auto rounding and rejecting out of range values
                 Dim num As Int32 = CType(Value, Int32)
                 'If not valid number then throw exception                    
                 If num < 30 Or num > 3000 Then Throw New Exception("must be a numeric value between 30 (inclusive) and 3000 (inclusive)")
+                DataStateChanged(EntityStateEnum.Modified, "noise_t")
+                _noise_t = Value
 
             Else
-                If _noise_t Is DBNull.Value Then Return 'Don't make changes
+                If _noise_t Is Nothing Then Return 'Don't make changes
                 DataStateChanged(EntityStateEnum.Modified, "noise_t")
                 _noise_t = Nothing
             End If
@@ -327,16 +327,16 @@ Public Class e_ant
             'empty string means delete the record
             If Value.HasValue Then
                 ' Gain applies to both directions and must lie between -6 and 70.
-                DataStateChanged(EntityStateEnum.Modified, "gain")
-                _gain = Value
 
                 'handle auto rounding and rejecting out of range values
                 Dim num As Single = CType(Value, Single)
                 'If not valid number then throw exception
                  If num < -6 Or num > 70 Then Throw New Exception("must be a numeric value between -6 (inclusive) and 70 (inclusive)")
+                DataStateChanged(EntityStateEnum.Modified, "gain")
+                _gain = Value
 
             Else
-                If _gain Is DBNull.Value Then Return 'Don't make changes
+                If _gain Is Nothing Then Return 'Don't make changes
                 DataStateChanged(EntityStateEnum.Modified, "gain")
                 _gain = Nothing
             End If
@@ -435,16 +435,16 @@ Public Class e_ant
                 If _emi_rcp = "R" Then
                     Throw New Exception("Pwr_ds_max not valid for receiving antenna")
                 End If
-                DataStateChanged(EntityStateEnum.Modified, "pwr_ds_max")
-                _pwr_ds_max = Value
 
                 'handle auto rounding and rejecting out of range values
                 Dim num As Single = CType(Value, Single)
                 'If not valid number then throw exception    
-                If num < -99.9 Or num > -10 Then Throw New Exception("must be a numeric value between -99.9 (inclusive) and -10 (inclusive)")
+                If num < -99.9F Or num > -10 Then Throw New Exception("must be a numeric value between -99.9 (inclusive) and -10 (inclusive)")
+                DataStateChanged(EntityStateEnum.Modified, "pwr_ds_max")
+                _pwr_ds_max = Value
 
             Else
-                If _pwr_ds_max Is DBNull.Value Then Return 'Don't make changes
+                If _pwr_ds_max Is Nothing Then Return 'Don't make changes
                 DataStateChanged(EntityStateEnum.Modified, "pwr_ds_max")
                 _pwr_ds_max = Nothing
             End If
@@ -469,17 +469,17 @@ Public Class e_ant
             If Value.HasValue Then
 
                 ' The accepted range is 0 to 999.99.
-                DataStateChanged(EntityStateEnum.Modified, "dgso")
-                _dgso = Value
 
                 'handle auto rounding and rejecting out of range values
                 Dim num As Single = CType(Value, Single)
                 'If not valid number then throw exception    
                 If num < 0 Or num > 999.99 Then Throw New Exception("must be a numeric value between 0  and 999.99 (inclusive)")
+                DataStateChanged(EntityStateEnum.Modified, "dgso")
+                _dgso = Value
 
 
             Else
-                If _dgso Is DBNull.Value Then Return  'Don't make changes
+                If _dgso Is Nothing Then Return  'Don't make changes
                 DataStateChanged(EntityStateEnum.Modified, "dgso")
                 _dgso = Nothing
             End If
@@ -543,13 +543,13 @@ Public Class e_ant
             ' Setting the same value does nothing. An empty value is stored without validation,
             ' and a list uses commas between classes.
             If Not Value = _stn_cls Then
-                _stn_cls = Value
-                DataStateChanged(EntityStateEnum.Modified, "stn_cls")
                 If Not Value = "" Then
                     If Not ValidateStnCls(Value) Then
                         Throw New Exception("Class of Station not valid for an earth station.  Use a comma to delimit more than one class of stationn.")
                     End If
                 End If
+                _stn_cls = Value
+                DataStateChanged(EntityStateEnum.Modified, "stn_cls")
             End If
 
         End Set
@@ -825,7 +825,7 @@ Public Class e_ant
             stn_cls_item = remaining_string.Substring(0, index - 1)
             'save rest of string 
             len = remaining_string.Length
-            remaining_string = remaining_string.Substring(index + 1)
+            remaining_string = remaining_string.Substring(index)
             CurrClassType = validstnclass.StnClsType(stn_cls_item)
         Else
             'no more commas; get the last part of the string

@@ -35,135 +35,137 @@ Public Class e_antDataAccess
 
         Dim mydal As New msAccessDal
         mydal.OpenConnection(_dbName)
+        Try
 
-        Dim myDs As DataSet = mydal.ExecuteMultipleQuery(sCmd1, sCmd2)
+            Dim myDs As DataSet = mydal.ExecuteMultipleQuery(sCmd1, sCmd2)
 
-        ' With no beams, the caller still gets one blank item to edit instead of an empty
-        ' collection.
-        If myDs.Tables(0).Rows.Count = 0 Then
-            mye_ant.AddNew()
+            ' With no beams, the caller still gets one blank item to edit instead of an empty
+            ' collection.
+            If myDs.Tables(0).Rows.Count = 0 Then
+                mye_ant.AddNew()
 
-            mydal.CloseConnection()
-            Return mye_ant
-        End If
-
-        Dim beam_name As String = ""
-        Dim emi_rcp As String = ""
-        Dim bdwdth As Integer
-
-        Dim freq_max As Double
-        Dim freq_min As Double
-        Dim grp_id As Long
-        Dim pattern_id As Integer
-        Dim service As String
-
-        Dim relate(2) As DataColumn
-        Dim column(2) As DataColumn
-
-        relate(0) = myDs.Tables("e_ant").Columns("ntc_id")
-        relate(1) = myDs.Tables("e_ant").Columns("beam_name")
-        relate(2) = myDs.Tables("e_ant").Columns("emi_rcp")
-        column(0) = myDs.Tables("group").Columns("ntc_id")
-        column(1) = myDs.Tables("group").Columns("beam_name")
-        column(2) = myDs.Tables("group").Columns("emi_rcp")
-
-        Dim MyDr As DataRelation
-        ' The relation needs the result tables named "e_ant" and "group". A group row whose key
-        ' matches no beam is never read.
-        MyDr = New DataRelation("e_antGroups", relate, column)
-        myDs.Relations.Add(MyDr)
-
-        Dim myRow, childRow As DataRow
-        Dim myPattern As AntPattern
-        Dim myTotalants As Integer = 0
-        Dim pwr_ds_max As Object
-        Dim seq_no As Integer
-        '---------------------------------------
-        For Each myRow In myDs.Tables("e_ant").Rows
-            myTotalants = 0
-            service = ""
-            emi_rcp = myRow("emi_rcp")
-            beam_name = myRow("beam_name")
-
-            If IsDBNull(myRow("pattern_id")) Then
-                pattern_id = 0
-            Else
-                pattern_id = myRow("pattern_id")
+                Return mye_ant
             End If
 
-            '#### New per 2018/02/07
-            Dim myAntPatternDAL As New AntPatternDataAccess
-            ' The pattern is read once per beam, and its fields are copied into every group item
-            ' of that beam. A null pattern_id is looked up as 0.
-            myPattern = myAntPatternDAL.SelectOne(pattern_id)
+            Dim beam_name As String = ""
+            Dim emi_rcp As String = ""
+            Dim bdwdth As Integer
 
-            ' Each e_ant row yields one item per matching group row, keyed on ntc_id, beam_name
-            ' and emi_rcp. A beam with no groups gets the single placeholder item added after this
-            ' loop.
-            For Each childRow In myRow.GetChildRows("e_antGroups")
-                myTotalants = myTotalants + 1
-                seq_no = 0
-                ' Reset for every group so that one group's emission power and seq_no cannot carry
-                ' over to the next.
-                pwr_ds_max = DBNull.Value
-                If IsDBNull(childRow("grp_id")) Then
-                    grp_id = 0
+            Dim freq_max As Double
+            Dim freq_min As Double
+            Dim grp_id As Long
+            Dim pattern_id As Integer
+            Dim service As String
+
+            Dim relate(2) As DataColumn
+            Dim column(2) As DataColumn
+
+            relate(0) = myDs.Tables("e_ant").Columns("ntc_id")
+            relate(1) = myDs.Tables("e_ant").Columns("beam_name")
+            relate(2) = myDs.Tables("e_ant").Columns("emi_rcp")
+            column(0) = myDs.Tables("group").Columns("ntc_id")
+            column(1) = myDs.Tables("group").Columns("beam_name")
+            column(2) = myDs.Tables("group").Columns("emi_rcp")
+
+            Dim MyDr As DataRelation
+            ' The relation needs the result tables named "e_ant" and "group". A group row whose key
+            ' matches no beam is never read.
+            MyDr = New DataRelation("e_antGroups", relate, column, False)
+            myDs.Relations.Add(MyDr)
+
+            Dim myRow, childRow As DataRow
+            Dim myPattern As AntPattern
+            Dim myTotalants As Integer = 0
+            Dim pwr_ds_max As Object
+            Dim seq_no As Integer
+            '---------------------------------------
+            For Each myRow In myDs.Tables("e_ant").Rows
+                myTotalants = 0
+                service = ""
+                emi_rcp = myRow("emi_rcp")
+                beam_name = myRow("beam_name")
+
+                If IsDBNull(myRow("pattern_id")) Then
+                    pattern_id = 0
                 Else
-                    grp_id = childRow("grp_id")
-                    service = GetGrpSrvCls(grp_id, mydal)
-                    ' Emission power is only looked up for "E" beams. Other beams keep DBNull and
-                    ' seq_no 0.
-                    If emi_rcp = "E" Then
-                        pwr_ds_max = GetWorseCasePwrDsMax(grp_id, mydal)
+                    pattern_id = myRow("pattern_id")
+                End If
 
-                        If pwr_ds_max IsNot DBNull.Value Then
-                            seq_no = 1
+                '#### New per 2018/02/07
+                Dim myAntPatternDAL As New AntPatternDataAccess
+                ' The pattern is read once per beam, and its fields are copied into every group item
+                ' of that beam. A null pattern_id is looked up as 0.
+                myPattern = myAntPatternDAL.SelectOne(pattern_id)
+
+                ' Each e_ant row yields one item per matching group row, keyed on ntc_id, beam_name
+                ' and emi_rcp. A beam with no groups gets the single placeholder item added after this
+                ' loop.
+                For Each childRow In myRow.GetChildRows("e_antGroups")
+                    myTotalants = myTotalants + 1
+                    seq_no = 0
+                    ' Reset for every group so that one group's emission power and seq_no cannot carry
+                    ' over to the next.
+                    pwr_ds_max = DBNull.Value
+                    If IsDBNull(childRow("grp_id")) Then
+                        grp_id = 0
+                    Else
+                        grp_id = childRow("grp_id")
+                        service = GetGrpSrvCls(grp_id, mydal)
+                        ' Emission power is only looked up for "E" beams. Other beams keep DBNull and
+                        ' seq_no 0.
+                        If emi_rcp = "E" Then
+                            pwr_ds_max = GetWorseCasePwrDsMax(grp_id, mydal)
+
+                            If pwr_ds_max IsNot DBNull.Value Then
+                                seq_no = 1
+                            End If
+
                         End If
-
                     End If
-                End If
 
-                If IsDBNull(childRow("bdwdth")) Then
-                    bdwdth = 0
-                Else
-                    bdwdth = childRow("bdwdth")
-                End If
+                    If IsDBNull(childRow("bdwdth")) Then
+                        bdwdth = 0
+                    Else
+                        bdwdth = childRow("bdwdth")
+                    End If
 
-                If IsDBNull(childRow("freq_min")) Then
-                    freq_min = 0
-                Else
-                    freq_min = childRow("freq_min")
-                End If
+                    If IsDBNull(childRow("freq_min")) Then
+                        freq_min = 0
+                    Else
+                        freq_min = childRow("freq_min")
+                    End If
 
-                If IsDBNull(childRow("freq_max")) Then
-                    freq_max = 0
-                Else
-                    freq_max = childRow("freq_max")
+                    If IsDBNull(childRow("freq_max")) Then
+                        freq_max = 0
+                    Else
+                        freq_max = childRow("freq_max")
+                    End If
+                    ' Set pattern from pattern_id of this beam
+                    With myPattern
+                        mye_ant.Add(New e_ant(_ntc_id, emi_rcp & "", beam_name & "", grp_id, seq_no, myRow("gain"), _
+                                          myRow("dgso"), childRow("noise_t"), pwr_ds_max, freq_min, freq_max, bdwdth,
+                                          service, pattern_id, .pattern, .coefa, .coefb, .coefc, .coefd, .phi1))
+                    End With
+                Next
+
+                If myTotalants = 0 Then
+
+                    ' The placeholder keeps a beam without groups visible. Its grp_id 0 and seq_no 0
+                    ' make UpdateOne insert a group and an emiss row for it later.
+                    mye_ant.Add(New e_ant(_ntc_id, emi_rcp & "", beam_name, 0, 0, _
+                                          myRow("gain"), myRow("dgso"), DBNull.Value, DBNull.Value, 0, 0, _
+                                          0, "", pattern_id, myPattern.pattern, myPattern.coefa, myPattern.coefb, myPattern.coefc, myPattern.coefd, myPattern.phi1))
                 End If
-                ' Set pattern from pattern_id of this beam
-                With myPattern
-                    mye_ant.Add(New e_ant(_ntc_id, emi_rcp & "", beam_name & "", grp_id, seq_no, myRow("gain"), _
-                                      myRow("dgso"), childRow("noise_t"), pwr_ds_max, freq_min, freq_max, bdwdth,
-                                      service, pattern_id, .pattern, .coefa, .coefb, .coefc, .coefd, .phi1))
-                End With
             Next
-
-            If myTotalants = 0 Then
-
-                ' The placeholder keeps a beam without groups visible. Its grp_id 0 and seq_no 0
-                ' make UpdateOne insert a group and an emiss row for it later.
-                mye_ant.Add(New e_ant(_ntc_id, emi_rcp & "", beam_name, 0, 0, _
-                                      DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, 0, 0, _
-                                      0, "", 0, "", DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value))
+            '------------------------------------------------------
+            If mye_ant.Count = 0 Then
+                mye_ant.AddNew()
             End If
-        Next
-        '------------------------------------------------------
-        If mye_ant.Count = 0 Then
-            mye_ant.AddNew()
-        End If
 
-        mydal.CloseConnection()
-        Return mye_ant
+            Return mye_ant
+        Finally
+            mydal.CloseConnection()
+        End Try
     End Function
 
     '-----------------------------------------------------------
@@ -339,7 +341,7 @@ Public Class e_antDataAccess
 
         bDeleted = mydal.ExecuteNonQuery(myCmd)
         mydal.CloseConnection()
-
+        Return bDeleted
     End Function
     'DeleteEmptyEAnt()
     Public Function DeleteEmptyEAnt(ByVal beam_name As String, ByVal emi_rcp As String) As Boolean
@@ -649,7 +651,7 @@ Public Class e_antDataAccess
         End With
 
         Dim bUp As Boolean = mydal.ExecuteNonQuery(myCmd)
-
+        Return bUp
     End Function
     '-------------------
     Private Function InsertAssgn(mydal As msAccessDal, grp_id As Integer, seq_no As Integer, freq As String) _
@@ -664,7 +666,7 @@ Public Class e_antDataAccess
         End With
 
         Dim bInsert As Boolean = mydal.ExecuteNonQuery(myCmd)
-
+        Return bInsert
     End Function
     '------------------------------------------------------------------------
     Private Function InsertSrvCls(mydal As msAccessDal, grp_id As Integer, seq_no As Integer, stn_cls As String) _
@@ -682,7 +684,7 @@ Public Class e_antDataAccess
         End With
 
         Dim bInsert As Boolean = mydal.ExecuteNonQuery(myCmd)
-
+        Return bInsert
     End Function
     '-----------------------------------------------------------------------
     Private Function UpdateStnCls(mydal As msAccessDal, grp_id As Integer, seq_no As Integer, stn_cls As String) _
@@ -694,7 +696,7 @@ Public Class e_antDataAccess
         End With
 
         Dim bUp As Boolean = mydal.ExecuteNonQuery(myCmd)
-
+        Return bUp
     End Function
     '-----------------------------------------------------------------------------
     Private Function IsSrvClsModified(ByVal grp_id As Integer, ByVal stn_cls As String, mydal As msAccessDal) As Boolean

@@ -113,7 +113,7 @@ Public Class e_ant_elev
     Private Overloads ReadOnly Property Error1() As String Implements System.ComponentModel.IDataErrorInfo.Error
         Get
             ' Error handling omitted for clarity. 
-            If _azm Is DBNull.Value Or _elev_ang Is DBNull.Value Then
+            If _azm Is Nothing Or _elev_ang Is Nothing Then
                 Return "Azimuth and elevation angle required"
 
             End If
@@ -159,13 +159,13 @@ Public Class e_ant_elev
                     Throw New Exception("Must be between 0 (inclusive) to 360 (inclusive) degrees")
 
                 Else
-                    DataStateChanged(EntityStateEnum.Modified, "azm")
                     _azm = Value
+                    DataStateChanged(EntityStateEnum.Modified, "azm")
                 End If
             Else
-                If _azm Is DBNull.Value Then Return 'Don't make changes
-                DataStateChanged(EntityStateEnum.Modified, "azm")
+                If _azm Is Nothing Then Return 'Don't make changes
                 _azm = Nothing 'Add validation to be sure this field  is optional.
+                DataStateChanged(EntityStateEnum.Modified, "azm")
             End If
 
         End Set
@@ -201,14 +201,14 @@ Public Class e_ant_elev
 
                 End If
 
-                DataStateChanged(EntityStateEnum.Modified, "elev_ang")
                 _elev_ang = Value
+                DataStateChanged(EntityStateEnum.Modified, "elev_ang")
 
             Else 'Empty string or 'null' means delete the record
-                If _elev_ang Is DBNull.Value Then Return 'Don't make changes
+                If _elev_ang Is Nothing Then Return 'Don't make changes
                 ' Clearing stores Nothing and marks the record modified.
-                DataStateChanged(EntityStateEnum.Modified, "elev_ang") 'Add validation to be sure this field  is optional.
                 _elev_ang = Nothing
+                DataStateChanged(EntityStateEnum.Modified, "elev_ang") 'Add validation to be sure this field  is optional.
             End If
 
         End Set

@@ -245,7 +245,7 @@ Public Class e_stn
             If Value IsNot Nothing Then
                 ' No range check. The field is assigned before the event, so handlers see the
                 ' new value, and an equal value raises nothing.
-                If Value <> _lat_dec Then
+                If _lat_dec Is Nothing OrElse Value <> _lat_dec Then
                     _lat_dec = Value
                     DataStateChanged(EntityStateEnum.Modified, "lat_dec")
                 End If
@@ -272,7 +272,7 @@ Public Class e_stn
                 DataStateChanged(EntityStateEnum.Modified, "elev_min")
                 _elev_min = Value
             Else
-                If _elev_min Is DBNull.Value Then
+                If _elev_min Is Nothing Then
 
                 Else
                     DataStateChanged(EntityStateEnum.Modified, "elev_min")
@@ -294,7 +294,7 @@ Public Class e_stn
                 DataStateChanged(EntityStateEnum.Modified, "azm_fr")
                 _azm_fr = Value
             Else
-                If _azm_fr Is DBNull.Value Then
+                If _azm_fr Is Nothing Then
 
                 Else
                     DataStateChanged(EntityStateEnum.Modified, "azm_fr")
@@ -315,7 +315,7 @@ Public Class e_stn
                 DataStateChanged(EntityStateEnum.Modified, "azm_to")
                 _azm_to = Value
             Else
-                If _azm_to Is DBNull.Value Then
+                If _azm_to Is Nothing Then
 
                 Else
                     DataStateChanged(EntityStateEnum.Modified, "azm_to")
@@ -333,7 +333,7 @@ Public Class e_stn
             If Value IsNot Nothing Then
                 ' Same pattern as lat_dec: the field is assigned first, and nothing is raised
                 ' when the value is unchanged.
-                If Value <> _long_dec Then
+                If _long_dec Is Nothing OrElse Value <> _long_dec Then
                     _long_dec = Value
                     DataStateChanged(EntityStateEnum.Modified, "long_dec")
                 End If

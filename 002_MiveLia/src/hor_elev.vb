@@ -66,7 +66,7 @@ Public Class hor_elev
 
         Get
 
-            If _azm Is DBNull.Value Or _elev_ang Is DBNull.Value Then
+            If _azm Is Nothing Or _elev_ang Is Nothing Then
                 Return "Azimuth and elevation angle required"
             Else
 
@@ -151,18 +151,18 @@ Public Class hor_elev
                 If number < 0.0F Or number > 360.0F Then
                     Throw New System.Exception("Must be between 0 (inclusive) to 360 (inclusive) degrees")
                 End If
-                ' PropertyChanged fires before the field is stored, so handlers reading azm at
-                ' that moment still see the old value.
-                DataStateChanged(EntityStateEnum.Modified, "azm")
+                ' The field is stored before PropertyChanged fires, so handlers reading azm at
+                ' that moment see the new value.
                 _azm = Value
+                DataStateChanged(EntityStateEnum.Modified, "azm")
             Else
-                If _azm Is DBNull.Value Then
+                If _azm Is Nothing Then
                     'do nothing
                 Else
+                    _azm = Nothing
                     DataStateChanged(EntityStateEnum.Modified, "azm")
 
                 End If
-                _azm = Nothing
 
             End If
 
@@ -184,18 +184,18 @@ Public Class hor_elev
                 If number < -90.0F Or number > 90.0F Then
                     Throw New System.Exception("must be a numeric value between -90 (exclusive) and 90 (inclusive)")
                 End If
-                ' As with azm, handlers see the old value because the field is stored after the
-                ' event.
-                DataStateChanged(EntityStateEnum.Modified, "elev_ang")
+                ' As with azm, handlers see the new value because the field is stored before
+                ' the event.
                 _elev_ang = Value
+                DataStateChanged(EntityStateEnum.Modified, "elev_ang")
             Else
-                If _elev_ang Is DBNull.Value Then
+                If _elev_ang Is Nothing Then
                     'do nothing
                 Else
+                    _elev_ang = Nothing
                     DataStateChanged(EntityStateEnum.Modified, "elev_ang")
 
                 End If
-                _elev_ang = Nothing
 
 
             End If
@@ -214,19 +214,19 @@ Public Class hor_elev
         Set(ByVal Value As System.Nullable(Of Single))
             If value.HasValue Then
                 Dim number As Single = Value
-                If number < 0.1 Or number > 99.9 Then
+                If number < 0.1 Or number > 99.9F Then
                     Throw New System.Exception("must be a numeric value between 0 (exclusive) and 99.9 (inclusive)")
                 End If
-                DataStateChanged(EntityStateEnum.Modified, "hor_dist")
                 _hor_dist = Value
+                DataStateChanged(EntityStateEnum.Modified, "hor_dist")
             Else
-                If _hor_dist Is DBNull.Value Then
+                If _hor_dist Is Nothing Then
                     'do nothing
                 Else
+                    _hor_dist = Nothing
                     DataStateChanged(EntityStateEnum.Modified, "hor_dist")
 
                 End If
-                _hor_dist = Nothing
 
 
             End If

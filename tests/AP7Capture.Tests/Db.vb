@@ -16,7 +16,7 @@ Public Module Db
     Private Function MakeRefDb() As Boolean
         Dim file As String = Configuration.ConfigurationManager.AppSettings("refdbName")
         IO.File.Copy("spacerefdb.mdb", file, True)
-        Execute(file, "insert into rf_stn_name values ('TOULOUSE', 1, 'E', 26, 40, 43, 'N', 36, 20, 'F')")
+        Execute(file, "insert into rf_stn_name values ('TOULOUSE', 1, 'E', 26, 40, 43, 'N', 6, 20, 'F')")
         Execute(file, "insert into rf_adm values ('F'), ('USA')")
         Execute(file, "insert into rf_ctry values ('F'), ('USA')")
         Execute(file, "insert into rf_sat_name values ('EUTELSAT 5', 5.5)")

@@ -117,7 +117,9 @@ Public Class ProgramTests
                    List.SearchButton.PerformClick()
                    Assert.Equal("1 earth station found.", List.lblresults.Text)
                    Ui.ReplyFile(Main.OpenFileDialog1, version7)
-                   List.btnopen_mdb.PerformClick()
+                   Main.NewEarthStationDatabaseToolStripMenuItem.PerformClick()
+                   Assert.Equal("", Main.dbname)
+                   Assert.False(Details.Visible)
                    Ui.ReplyFile(Main.OpenFileDialog1, text)
                    List.btnopen_mdb.PerformClick()
                    Ui.ReplyFile(Main.OpenFileDialog1, missing)
@@ -133,7 +135,7 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub NewAP7InputCopiesTheEmptyDatabaseThenOpensANewStation()
-        Dim name As String = Db.NewName()
+        Dim name As String = Db.NewName() & ".MDB"
         Ui.Run(Sub()
                    Main.Show()
                    Ui.ReplyFile(Main.OpenFileDialog1, name)
@@ -141,15 +143,27 @@ Public Class ProgramTests
                    Assert.True(Details.Visible)
                    Assert.Equal("New Earth Station:  ", Main.lblntc_id.Text)
                End Sub)
-        Assert.Equal("8", Db.Value(name & ".mdb", "select version_no from srs_ooak"))
+        Assert.Equal("8", Db.Value(name, "select version_no from srs_ooak"))
 
         Db.AddStation(file, "ALPHA")
+        Ui.Run(Sub() Details.ListButton.PerformClick())
+        OpenAndList(file)
+        Ui.Run(Sub()
+                   Ui.ReplyFile(Main.OpenFileDialog1, Nothing)
+                   List.btnNew_mdb.PerformClick()
+                   Details.ListButton.PerformClick()
+                   Ui.ReplyFile(Main.OpenFileDialog1, "/nonexistent/" & IO.Path.GetFileName(Db.NewName()))
+                   List.btnNew_mdb.PerformClick()
+                   Assert.Equal("", Main.dbname)
+               End Sub)
+        Assert.StartsWith("Failed creating new database", Ui.Messages.Single())
+        Assert.Equal("1", Db.Value(file, "select count(*) from e_stn"))
         Ui.Run(Sub()
                    Ui.ReplyFile(Main.OpenFileDialog1, file)
                    Ui.Reply("Yes")
                    Main.NewEarthStationDatabaseToolStripMenuItem.PerformClick()
                End Sub)
-        Assert.StartsWith("This file already exists.", Ui.Messages.Single())
+        Assert.StartsWith("This file already exists.", Ui.Messages.Last())
         Assert.Equal("0", Db.Value(file, "select count(*) from e_stn"))
     End Sub
 
@@ -179,6 +193,16 @@ Public Class ProgramTests
                    List.SearchButton.PerformClick()
                End Sub)
         Assert.Equal("0 earth stations found.", Ui.Ask(Function() List.lblresults.Text))
+        Ui.Run(Sub()
+                   List.SearchNtc_id.Text = "abc"
+                   List.SearchButton.PerformClick()
+               End Sub)
+        Assert.Equal("0 earth stations found.", Ui.Ask(Function() List.lblresults.Text))
+        Ui.Run(Sub()
+                   List.SearchNtc_id.Text = "  "
+                   List.SearchButton.PerformClick()
+               End Sub)
+        Assert.Equal("3 earth stations found.", Ui.Ask(Function() List.lblresults.Text))
     End Sub
 
     <Fact>
@@ -244,13 +268,21 @@ Public Class ProgramTests
     Public Sub CloneGoesIntoThisDatabaseOrIntoANewOne()
         Db.AddStation(file, "ALPHA")
         OpenAndList(file)
+        Dim keepShown As Boolean = True
         Ui.Run(Sub()
                    List.DataGridView1.Rows(0).Selected = True
                    List.btnwhatif.PerformClick()
                    Assert.Equal("Cloning Earth Station Id:  1", Main.lblntc_id.Text)
-                   Ui.ReplyForm(Of Dialog1)(Sub(target) target.OK_Button.PerformClick())
+                   Ui.ReplyForm(Of Dialog1)(
+                       Sub(target)
+                           target.rbtnselectnew.Checked = True
+                           target.rbtncurrent.Checked = True
+                           keepShown = target.chkkeepntc_id.Visible
+                           target.OK_Button.PerformClick()
+                       End Sub)
                    Details.savebutton.PerformClick()
                End Sub)
+        Assert.False(keepShown)
         Assert.Equal("ALPHA,ALPHA", Db.Value(file, "select group_concat(stn_name) from e_stn"))
         Assert.Equal("1", Db.Value(file, "select count(*) from grp where ntc_id = 2"))
 
@@ -266,6 +298,8 @@ Public Class ProgramTests
                            Ui.ReplyFile(target.OpenFileDialog1, other)
                            Ui.Reply("Yes")
                            target.Btnbrowse.PerformClick()
+                           Ui.ReplyFile(target.OpenFileDialog1, Nothing)
+                           target.Btnbrowse.PerformClick()
                            target.OK_Button.PerformClick()
                        End Sub)
                    Details.saveasbutton.PerformClick()
@@ -273,26 +307,58 @@ Public Class ProgramTests
         Assert.StartsWith("This file does not exist.", Ui.Messages.Last())
         Assert.Equal("1 ALPHA", Db.Value(other & ".mdb", "select ntc_id || ' ' || stn_name from e_stn"))
         Assert.Equal("1", Db.Value(other & ".mdb", "select count(*) from grp"))
+
+        Dim upper As String = Db.NewName() & ".MDB"
+        IO.File.Copy(Configuration.ConfigurationManager.AppSettings("EmptyDBV8"), upper)
+        Edit(0)
+        Ui.Run(Sub()
+                   Ui.Reply("Yes")
+                   Ui.ReplyForm(Of Dialog1)(
+                       Sub(target)
+                           target.rbtnselectnew.Checked = True
+                           target.txtmdb.Text = upper
+                           Ui.Raise(target.txtmdb, "OnValidated", EventArgs.Empty)
+                           target.OK_Button.PerformClick()
+                       End Sub)
+                   Details.saveasbutton.PerformClick()
+               End Sub)
+        Assert.Equal("1 ALPHA", Db.Value(upper, "select ntc_id || ' ' || stn_name from e_stn"))
     End Sub
 
     <Fact>
     Public Sub DeleteEarthStationAsksThenClearsTheNotice()
         Db.AddStation(file, "ALPHA")
         Dim id As Integer = Db.AddStation(file, "BETA")
+        Db.AddStation(file, "GAMMA")
         OpenAndList(file)
         Ui.Run(Sub()
                    List.DataGridView1.CurrentCell = List.DataGridView1.Rows(1).Cells(0)
                    Ui.Reply("No")
                    List.btnDelete.PerformClick()
                End Sub)
-        Assert.Equal("2", Db.Value(file, "select count(*) from e_stn"))
+        Assert.Equal("3", Db.Value(file, "select count(*) from e_stn"))
         Ui.Run(Sub()
                    Ui.Reply("Yes")
                    List.btnDelete.PerformClick()
                End Sub)
         Assert.Equal("Are you sure you want to delete Notice id 2 Earth Station  BETA?", Ui.Messages.Last())
         Assert.DoesNotMatch("=[1-9]", Db.RowsOf(file, id))
-        Assert.Equal("1 earth station found.", Ui.Ask(Function() List.lblresults.Text))
+        Assert.Equal("2 earth stations found.", Ui.Ask(Function() List.lblresults.Text))
+        Ui.Run(Sub()
+                   List.DataGridView1.ClearSelection()
+                   List.btnDelete.PerformClick()
+               End Sub)
+        Assert.Equal("Please select an earth station from the list.", Ui.Messages.Last())
+        ' The Delete key on the second row while the first is current; Mono's grid raises no
+        ' UserDeletingRow, so the test raises it.
+        Ui.Run(Sub()
+                   Dim grid As DataGridView = List.DataGridView1
+                   grid.CurrentCell = grid.Rows(0).Cells(0)
+                   Ui.Reply("Yes")
+                   Ui.Raise(grid, "OnUserDeletingRow", New DataGridViewRowCancelEventArgs(grid.Rows(1)))
+               End Sub)
+        Assert.Equal("Are you sure you want to delete Notice id 3 Earth Station  GAMMA?", Ui.Messages.Last())
+        Assert.Equal("ALPHA", Db.Value(file, "select group_concat(stn_name) from e_stn"))
     End Sub
 
     ''' <summary>
@@ -350,9 +416,18 @@ Public Class ProgramTests
         Assert.Equal({"", "NON-GSO", "True"}, Ui.Ask(Function() {Details.txtlong_nom.Text, Details.lblstn_type.Text, CStr(Details.DataGridView3.Enabled)}))
         Ui.Messages.Clear()
         Ui.TypeInto(Details.DataGridView1, 0, 1, "90")
-        Ui.Run(Sub() Details.HorElevsBindingSource.AddNew())
-        Ui.TypeInto(Details.DataGridView1, 1, 1, "90")
+        ' New rows are off, as after a non-numeric azimuth, and a duplicate keeps them off.
+        Ui.Run(Sub()
+                   Details.HorElevsBindingSource.AddNew()
+                   Details.HorElevsBindingSource.EndEdit()
+                   Details.DataGridView1.CurrentCell = Details.DataGridView1.Rows(1).Cells(1)
+                   Details.HorElevsBindingSource.AllowNew = False
+               End Sub)
+        Dim azimuth As Rectangle = Ui.Ask(Function() Details.DataGridView1.GetCellDisplayRectangle(1, 1, False))
+        Ui.ClickOn(Details.DataGridView1, azimuth.X + azimuth.Width \ 2, azimuth.Y + azimuth.Height \ 2)
+        Ui.TypeAndTab("90")
         Assert.Equal("Duplicate Azm, please correct before continuing.", Ui.Messages.Single())
+        Assert.False(Ui.Ask(Function() Details.HorElevsBindingSource.AllowNew))
         Ui.Xdo("key Escape")
         Ui.Messages.Clear()
         Ui.TypeInto(Details.DataGridView3, 0, 1, "45")
@@ -371,9 +446,12 @@ Public Class ProgramTests
                    Assert.Equal("S", Details.lblntc_type.Text)
                End Sub)
         Ui.TypeInto(Details.DataGridView2, 0, 4, "EP,SN")
+        Ui.Xdo("key Escape")
         Ui.TypeInto(Details.DataGridView2, 0, 2, "99")
+        Ui.Xdo("key Escape")
         Assert.Equal({"Invalid input - Class of Station not valid for an earth station.  Use a comma to delimit more than one class of stationn.",
                       "Invalid input - must be a numeric value between -6 (inclusive) and 70 (inclusive)"}, Ui.Messages.Distinct())
+        Assert.Equal("EP 40", Ui.Ask(Function() CType(Details.EantsBindingSource(0), e_ant).stn_cls & " " & CType(Details.EantsBindingSource(0), e_ant).gain))
     End Sub
 
     ''' <summary>
@@ -414,10 +492,17 @@ Public Class ProgramTests
                    Details.cmbsat_name.SelectedIndex = 0
                End Sub)
         Ui.Xdo("key Tab")
-        Assert.Equal("TOULOUSE|1E26-40|43N36-20|F|EUTELSAT 5|5.5|GSO", Ui.Ask(Function() String.Join("|",
+        Assert.Equal("TOULOUSE|1E26-40|43N6-20|F|EUTELSAT 5|5.5|GSO", Ui.Ask(Function() String.Join("|",
             Details.Txtstn_name.Text, Details.txtlong_deg.Text & Details.txtlong_ew.Text & Details.txtlong_min.Text & "-" & Details.txtlong_sec.Text.Trim(),
             Details.txtlat_deg.Text & Details.txtlat_ns.Text & Details.txtlat_min.Text & "-" & Details.txtlat_sec.Text, Details.txtctry.Text,
             Details.Txtsat_name.Text, Details.txtlong_nom.Text, Details.lblstn_type.Text)))
+        ' A typed entry in the pick list's form, with no dash between minutes and seconds.
+        Ui.Run(Sub()
+                   Details.cmbstn_name.Text = "P ::long:2E20 lat:48N50 ctry:F"
+                   Ui.Raise(Details.cmbstn_name, "OnValidated", EventArgs.Empty)
+               End Sub)
+        Assert.Equal("P|48N|50|F", Ui.Ask(Function() String.Join("|",
+            Details.Txtstn_name.Text, Details.txtlat_deg.Text & Details.txtlat_ns.Text, Details.txtlat_sec.Text, Details.cmbctry.Text)))
     End Sub
 
     <Fact>
@@ -431,6 +516,11 @@ Public Class ProgramTests
                    Main.PasteToolStripMenuItem.PerformClick()
                End Sub)
         Assert.Equal("B7|E|42.00|3.5|EP|12,000.00000|12,500.00000||-35.0", Cells(Details.DataGridView2, 0, 0, 1, 2, 3, 4, 5, 6, 7, 8))
+        Ui.Run(Sub()
+                   Clipboard.SetText("B8" & vbTab & "R" & vbTab & "41.00" & vbTab & "3.00" & vbTab & "EP" & vbTab & "11000")
+                   Main.PasteToolStripMenuItem.PerformClick()
+               End Sub)
+        Assert.Equal("B8|R|41.00", Cells(Details.DataGridView2, 0, 0, 1, 2))
         Ui.Run(Sub()
                    Clipboard.SetText("1" & vbTab & "10" & vbTab & "2.5" & vbTab & "1.5" & vbNewLine & "2" & vbTab & "20" & vbTab & "3" & vbTab & "" & vbNewLine)
                    Details.DataGridView1.ClearSelection()

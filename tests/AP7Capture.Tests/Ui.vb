@@ -113,7 +113,7 @@ Public Module Ui
         TypeAndTab(text)
     End Sub
 
-    Private Sub TypeAndTab(ByVal text As String)
+    Public Sub TypeAndTab(ByVal text As String)
         Xdo("type --delay 20 -- """ & text & """")
         Xdo("key Tab")
     End Sub
@@ -127,12 +127,16 @@ Public Module Ui
     End Sub
 
     ''' <summary>
-    ''' The next file dialog takes this file name and is confirmed.
+    ''' The next file dialog takes this file name and is confirmed, or with no name is cancelled.
     ''' </summary>
     Public Sub ReplyFile(ByVal dialog As FileDialog, ByVal path As String)
         replies.Enqueue(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(
             Function(box) box.GetType().Name = "DialogForm",
             Sub(box)
+                If path Is Nothing Then
+                    CType(Field(dialog, "cancelButton"), Button).PerformClick()
+                    Return
+                End If
                 CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = path
                 CType(Field(dialog, "openSaveButton"), Button).PerformClick()
             End Sub))
