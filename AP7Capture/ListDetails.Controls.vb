@@ -1,7 +1,7 @@
 Partial Class ListDetails
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents DVDDetailsPanel As System.Windows.Forms.Panel
+    Friend WithEvents DetailsPanel As System.Windows.Forms.Panel
     Friend WithEvents ListButton As System.Windows.Forms.Button
     Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn

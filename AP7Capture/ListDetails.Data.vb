@@ -107,7 +107,7 @@ Partial Public Class ListDetails
 
     End Sub
 
-    Private Sub RefreshOnlineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListButton.Click
+    Private Sub ListButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListButton.Click
         MainForm.ShowSearchOnlinePart()
 
     End Sub
@@ -443,7 +443,7 @@ Partial Public Class ListDetails
     Private Function AreBeamCharsdifferent( _
                                         ByVal beam_name As String, ByVal emi_rcp As String, ByVal dgso As String, ByVal gain As String, ByVal pattern_id As Integer, ByVal theindex As Integer) As Boolean
         Dim rowindex As Integer
-        Dim antelev As e_ant
+        Dim eant As e_ant
         Dim results As Boolean = False
         Dim thebeam_gain As Single
         Dim the_gain As Single
@@ -465,20 +465,20 @@ Partial Public Class ListDetails
         ' We could also check for the case where one record's gain is null and the other one is not (but we are checking for blank gain rather than null)
 
 
-        For Each antelev In Me.EantsBindingSource
+        For Each eant In Me.EantsBindingSource
             ' Rows with the same trimmed beam_name and emi_rcp must agree on gain, dgso and
             ' pattern_id. The first mismatch returns True, while a stored null gain or dgso is not
             ' compared.
             If (rowindex <> theindex) Then
-                If Trim(antelev.beam_name) = Trim(beam_name) _
-         And Trim(antelev.emi_rcp) = Trim(emi_rcp) Then
+                If Trim(eant.beam_name) = Trim(beam_name) _
+         And Trim(eant.emi_rcp) = Trim(emi_rcp) Then
                     ' Now check the
                     ' gain,
                     ' and dgso
                     ' and pattern_id
 
-                    If antelev.gain.HasValue Then
-                        thebeam_gain = antelev.gain
+                    If eant.gain.HasValue Then
+                        thebeam_gain = eant.gain
                         If the_gain = thebeam_gain Then
                             gain_is_blank_for_current = False
                         Else
@@ -487,9 +487,9 @@ Partial Public Class ListDetails
                         End If
                     End If
 
-                    If antelev.dgso.HasValue Then
+                    If eant.dgso.HasValue Then
 
-                        thedgso = antelev.dgso
+                        thedgso = eant.dgso
                         If the_dgso = thedgso Then
                             dgso_is_blank_for_current = False
                         Else
@@ -498,7 +498,7 @@ Partial Public Class ListDetails
                         End If
 
                     End If
-                    If pattern_id <> antelev.pattern_id Then
+                    If pattern_id <> eant.pattern_id Then
                         results = True
                         Exit For
                     End If
@@ -597,7 +597,7 @@ Partial Public Class ListDetails
 
         EstnsBindingSource.DataSource = thedataaccess.SelectOne()
 
-        EstnsBindingSource.ResetBindings(True) 'Saturday
+        EstnsBindingSource.ResetBindings(True)
 
         ' Implicit conversion from text. An empty or unparsable d_rcv throws here.
         DateTimePicker1.Value = txtd_rcv.Text
@@ -646,7 +646,7 @@ Partial Public Class ListDetails
         EantsBindingSource.Position = 0
         EantsBindingSource.DataSource = eantdataaccess.SelectAll()
         EantsBindingSource.RaiseListChangedEvents = True
-        EantsBindingSource.ResetBindings(True) 'Saturday
+        EantsBindingSource.ResetBindings(True)
 
         Dim HorElevdataaccess As New HorElevDataAccess
         HorElevdataaccess._dbName = MainForm.dbname
@@ -654,7 +654,7 @@ Partial Public Class ListDetails
         HorElevsBindingSource.Position = 0
         HorElevsBindingSource.DataSource = HorElevdataaccess.SelectAll()
         HorElevsBindingSource.RaiseListChangedEvents = True
-        HorElevsBindingSource.ResetBindings(True) 'Saturday
+        HorElevsBindingSource.ResetBindings(True)
         ' With no rows, the count label is blanked and the rows are not numbered.
         If HorElevsBindingSource.Count > 0 Then
             NumberRows(DataGridView1)
@@ -671,7 +671,7 @@ Partial Public Class ListDetails
         EantElevsBindingSource.DataSource = EantElevdataaccess.SelectAll()
         EantElevsBindingSource.RaiseListChangedEvents = True
 
-        EantElevsBindingSource.ResetBindings(True) 'Saturday
+        EantElevsBindingSource.ResetBindings(True)
         If EantElevsBindingSource.Count > 0 Then
 
             NumberRows(DataGridView3)

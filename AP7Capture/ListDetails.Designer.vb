@@ -39,7 +39,7 @@ Partial Class ListDetails
         Dim DataGridViewCellStyle30 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle31 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle32 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
-        Me.DVDDetailsPanel = New System.Windows.Forms.Panel
+        Me.DetailsPanel = New System.Windows.Forms.Panel
         Me.lblant_elevrows = New System.Windows.Forms.Label
         Me.lblhor_elevrows = New System.Windows.Forms.Label
         Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
@@ -105,7 +105,7 @@ Partial Class ListDetails
         Me.FreqmaxDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.NoisetDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.PwrdsmaxDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
-        Me.PatternDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewButtonColumn
+        Me.PatternDataGridViewButtonColumn = New System.Windows.Forms.DataGridViewButtonColumn
         Me.CoefaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.CoefbDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.CoefcDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -130,7 +130,7 @@ Partial Class ListDetails
         Me.ErrorProvider2 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.saveasbutton = New System.Windows.Forms.Button
         Me.closebutton = New System.Windows.Forms.Button
-        Me.DVDDetailsPanel.SuspendLayout()
+        Me.DetailsPanel.SuspendLayout()
         CType(Me.EstnsBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.EantElevsBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -146,53 +146,53 @@ Partial Class ListDetails
         CType(Me.ErrorProvider2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'DVDDetailsPanel
+        'DetailsPanel
         '
-        Me.DVDDetailsPanel.BackColor = System.Drawing.Color.Transparent
-        Me.DVDDetailsPanel.BackgroundImage = My.Resources.Resources.panel_dvdInfo_noTxt
-        Me.DVDDetailsPanel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.DVDDetailsPanel.Controls.Add(Me.lblant_elevrows)
-        Me.DVDDetailsPanel.Controls.Add(Me.lblhor_elevrows)
-        Me.DVDDetailsPanel.Controls.Add(Me.DateTimePicker1)
-        Me.DVDDetailsPanel.Controls.Add(Me.txtd_rcv)
-        Me.DVDDetailsPanel.Controls.Add(Me.Label17)
-        Me.DVDDetailsPanel.Controls.Add(Me.DataGridView3)
-        Me.DVDDetailsPanel.Controls.Add(Me.TitleLabel)
-        Me.DVDDetailsPanel.Controls.Add(Me.txtntf_rsn)
-        Me.DVDDetailsPanel.Controls.Add(Me.cmbctry)
-        Me.DVDDetailsPanel.Controls.Add(Me.FlowLayoutPanel1)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllat_sec)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllat_min)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllat_ns)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllat_deg)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllong_sec)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllong_min)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllong_ew)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllong_deg)
-        Me.DVDDetailsPanel.Controls.Add(Me.Panel1)
-        Me.DVDDetailsPanel.Controls.Add(Me.Label5)
-        Me.DVDDetailsPanel.Controls.Add(Me.lblntc_type)
-        Me.DVDDetailsPanel.Controls.Add(Me.pnlpattern_lookup)
-        Me.DVDDetailsPanel.Controls.Add(Me.lbllong_nom)
-        Me.DVDDetailsPanel.Controls.Add(Me.flgeo_coord_txt)
-        Me.DVDDetailsPanel.Controls.Add(Me.Label1)
-        Me.DVDDetailsPanel.Controls.Add(Me.Label10)
-        Me.DVDDetailsPanel.Controls.Add(Me.txtctry)
-        Me.DVDDetailsPanel.Controls.Add(Me.txtsat_org)
-        Me.DVDDetailsPanel.Controls.Add(Me.txtadm)
-        Me.DVDDetailsPanel.Controls.Add(Me.Txtsat_name)
-        Me.DVDDetailsPanel.Controls.Add(Me.Txtstn_name)
-        Me.DVDDetailsPanel.Controls.Add(Me.DataGridView2)
-        Me.DVDDetailsPanel.Controls.Add(Me.DataGridView1)
-        Me.DVDDetailsPanel.Controls.Add(Me.cmbadm)
-        Me.DVDDetailsPanel.Controls.Add(Me.Label9)
-        Me.DVDDetailsPanel.Controls.Add(Me.cmbstn_name)
-        Me.DVDDetailsPanel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.DVDDetailsPanel.ForeColor = System.Drawing.Color.White
-        Me.DVDDetailsPanel.Location = New System.Drawing.Point(11, -9)
-        Me.DVDDetailsPanel.Name = "DVDDetailsPanel"
-        Me.DVDDetailsPanel.Size = New System.Drawing.Size(781, 516)
-        Me.DVDDetailsPanel.TabIndex = 0
+        Me.DetailsPanel.BackColor = System.Drawing.Color.Transparent
+        Me.DetailsPanel.BackgroundImage = My.Resources.Resources.panel_dvdInfo_noTxt
+        Me.DetailsPanel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.DetailsPanel.Controls.Add(Me.lblant_elevrows)
+        Me.DetailsPanel.Controls.Add(Me.lblhor_elevrows)
+        Me.DetailsPanel.Controls.Add(Me.DateTimePicker1)
+        Me.DetailsPanel.Controls.Add(Me.txtd_rcv)
+        Me.DetailsPanel.Controls.Add(Me.Label17)
+        Me.DetailsPanel.Controls.Add(Me.DataGridView3)
+        Me.DetailsPanel.Controls.Add(Me.TitleLabel)
+        Me.DetailsPanel.Controls.Add(Me.txtntf_rsn)
+        Me.DetailsPanel.Controls.Add(Me.cmbctry)
+        Me.DetailsPanel.Controls.Add(Me.FlowLayoutPanel1)
+        Me.DetailsPanel.Controls.Add(Me.lbllat_sec)
+        Me.DetailsPanel.Controls.Add(Me.lbllat_min)
+        Me.DetailsPanel.Controls.Add(Me.lbllat_ns)
+        Me.DetailsPanel.Controls.Add(Me.lbllat_deg)
+        Me.DetailsPanel.Controls.Add(Me.lbllong_sec)
+        Me.DetailsPanel.Controls.Add(Me.lbllong_min)
+        Me.DetailsPanel.Controls.Add(Me.lbllong_ew)
+        Me.DetailsPanel.Controls.Add(Me.lbllong_deg)
+        Me.DetailsPanel.Controls.Add(Me.Panel1)
+        Me.DetailsPanel.Controls.Add(Me.Label5)
+        Me.DetailsPanel.Controls.Add(Me.lblntc_type)
+        Me.DetailsPanel.Controls.Add(Me.pnlpattern_lookup)
+        Me.DetailsPanel.Controls.Add(Me.lbllong_nom)
+        Me.DetailsPanel.Controls.Add(Me.flgeo_coord_txt)
+        Me.DetailsPanel.Controls.Add(Me.Label1)
+        Me.DetailsPanel.Controls.Add(Me.Label10)
+        Me.DetailsPanel.Controls.Add(Me.txtctry)
+        Me.DetailsPanel.Controls.Add(Me.txtsat_org)
+        Me.DetailsPanel.Controls.Add(Me.txtadm)
+        Me.DetailsPanel.Controls.Add(Me.Txtsat_name)
+        Me.DetailsPanel.Controls.Add(Me.Txtstn_name)
+        Me.DetailsPanel.Controls.Add(Me.DataGridView2)
+        Me.DetailsPanel.Controls.Add(Me.DataGridView1)
+        Me.DetailsPanel.Controls.Add(Me.cmbadm)
+        Me.DetailsPanel.Controls.Add(Me.Label9)
+        Me.DetailsPanel.Controls.Add(Me.cmbstn_name)
+        Me.DetailsPanel.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DetailsPanel.ForeColor = System.Drawing.Color.White
+        Me.DetailsPanel.Location = New System.Drawing.Point(11, -9)
+        Me.DetailsPanel.Name = "DetailsPanel"
+        Me.DetailsPanel.Size = New System.Drawing.Size(781, 516)
+        Me.DetailsPanel.TabIndex = 0
         '
         'lblant_elevrows
         '
@@ -817,7 +817,7 @@ Partial Class ListDetails
         DataGridViewCellStyle7.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridView2.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         Me.DataGridView2.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.BeamnameDataGridViewTextBoxColumn, Me.EmircpDataGridViewTextBoxColumn, Me.GainDataGridViewTextBoxColumn, Me.dgso, Me.StnclsDataGridViewTextBoxColumn, Me.FreqminDataGridViewTextBoxColumn, Me.FreqmaxDataGridViewTextBoxColumn, Me.NoisetDataGridViewTextBoxColumn, Me.PwrdsmaxDataGridViewTextBoxColumn, Me.PatternDataGridViewTextBoxColumn, Me.CoefaDataGridViewTextBoxColumn, Me.CoefbDataGridViewTextBoxColumn, Me.CoefcDataGridViewTextBoxColumn, Me.CoefdDataGridViewTextBoxColumn, Me.Phi1DataGridViewTextBoxColumn, Me.PatternidDataGridViewTextBoxColumn, Me.grp_id})
+        Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.BeamnameDataGridViewTextBoxColumn, Me.EmircpDataGridViewTextBoxColumn, Me.GainDataGridViewTextBoxColumn, Me.dgso, Me.StnclsDataGridViewTextBoxColumn, Me.FreqminDataGridViewTextBoxColumn, Me.FreqmaxDataGridViewTextBoxColumn, Me.NoisetDataGridViewTextBoxColumn, Me.PwrdsmaxDataGridViewTextBoxColumn, Me.PatternDataGridViewButtonColumn, Me.CoefaDataGridViewTextBoxColumn, Me.CoefbDataGridViewTextBoxColumn, Me.CoefcDataGridViewTextBoxColumn, Me.CoefdDataGridViewTextBoxColumn, Me.Phi1DataGridViewTextBoxColumn, Me.PatternidDataGridViewTextBoxColumn, Me.grp_id})
         Me.DataGridView2.DataSource = Me.EantsBindingSource
         Me.DataGridView2.Location = New System.Drawing.Point(12, 162)
         Me.DataGridView2.MultiSelect = False
@@ -937,20 +937,20 @@ Partial Class ListDetails
         Me.PwrdsmaxDataGridViewTextBoxColumn.Name = "PwrdsmaxDataGridViewTextBoxColumn"
         Me.PwrdsmaxDataGridViewTextBoxColumn.Width = 70
         '
-        'PatternDataGridViewTextBoxColumn
+        'PatternDataGridViewButtonColumn
         '
-        Me.PatternDataGridViewTextBoxColumn.DataPropertyName = "pattern"
+        Me.PatternDataGridViewButtonColumn.DataPropertyName = "pattern"
         DataGridViewCellStyle19.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle19.BackColor = System.Drawing.Color.AliceBlue
         DataGridViewCellStyle19.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.PatternDataGridViewTextBoxColumn.DefaultCellStyle = DataGridViewCellStyle19
-        Me.PatternDataGridViewTextBoxColumn.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.PatternDataGridViewTextBoxColumn.HeaderText = "Antenna pattern"
-        Me.PatternDataGridViewTextBoxColumn.Name = "PatternDataGridViewTextBoxColumn"
-        Me.PatternDataGridViewTextBoxColumn.ReadOnly = True
-        Me.PatternDataGridViewTextBoxColumn.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.PatternDataGridViewTextBoxColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
-        Me.PatternDataGridViewTextBoxColumn.ToolTipText = "Press to load antenna pattern list"
+        Me.PatternDataGridViewButtonColumn.DefaultCellStyle = DataGridViewCellStyle19
+        Me.PatternDataGridViewButtonColumn.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.PatternDataGridViewButtonColumn.HeaderText = "Antenna pattern"
+        Me.PatternDataGridViewButtonColumn.Name = "PatternDataGridViewButtonColumn"
+        Me.PatternDataGridViewButtonColumn.ReadOnly = True
+        Me.PatternDataGridViewButtonColumn.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.PatternDataGridViewButtonColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        Me.PatternDataGridViewButtonColumn.ToolTipText = "Press to load antenna pattern list"
         '
         'CoefaDataGridViewTextBoxColumn
         '
@@ -1251,13 +1251,13 @@ Partial Class ListDetails
         Me.BackgroundImage = My.Resources.Resources.PanelBG_Tile
         Me.Controls.Add(Me.closebutton)
         Me.Controls.Add(Me.saveasbutton)
-        Me.Controls.Add(Me.DVDDetailsPanel)
+        Me.Controls.Add(Me.DetailsPanel)
         Me.Controls.Add(Me.ListButton)
         Me.Controls.Add(Me.savebutton)
         Me.Name = "ListDetails"
         Me.Size = New System.Drawing.Size(900, 510)
-        Me.DVDDetailsPanel.ResumeLayout(False)
-        Me.DVDDetailsPanel.PerformLayout()
+        Me.DetailsPanel.ResumeLayout(False)
+        Me.DetailsPanel.PerformLayout()
         CType(Me.EstnsBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DataGridView3, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.EantElevsBindingSource, System.ComponentModel.ISupportInitialize).EndInit()

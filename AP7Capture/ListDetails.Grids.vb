@@ -6,186 +6,182 @@ Partial Public Class ListDetails
 
     ''' <summary>
     ''' Fills the current DataGridView2 row from one tab-separated clipboard line. Fields are read
-    ''' left to right: satellite, beam, E/R, gain text, status, antenna id, gain, pattern code and
-    ''' pattern text. Then five fields are skipped, and whatever text remains is the row id.
+    ''' left to right: beam name, E/R, gain, dgso, class of station, min and max frequency, noise
+    ''' temperature and pwr ds max. Then five fields are skipped, and whatever text remains is the
+    ''' pattern id.
     ''' </summary>
     Private Sub PasteitFromClipBoard()
-        Dim orgiValue As String
-        Dim str_sat_name As String = ""
+        Dim origValue As String
         Dim str_beam_name As String = ""
-        Dim str_e_r As String = ""
-        Dim int_gain As Double
+        Dim str_emi_rcp As String = ""
         Dim tmp_gain As String = ""
-        Dim str_status As String = ""
-        Dim int_ant_id As Double
-        Dim int_acode As Object = Nothing
-        Dim tmp_acode As String = Nothing
-        orgiValue = Clipboard.GetText
-        Dim intena_pattern As Integer
-        Dim int_cnty_id As Integer
-        Dim str_same As String
+        Dim dbl_freq_max As Double
+        Dim tmp_dgso As String = ""
+        Dim str_stn_cls As String = ""
+        Dim dbl_freq_min As Double
+        Dim int_noise_t As Object = Nothing
+        Dim tmp_pwr_ds_max As String = Nothing
+        origValue = Clipboard.GetText
         Dim intPos As Integer
-        Dim lngRowId As Integer
-        Dim stn_name As String
-        Dim intant_id As Integer
+        Dim int_pattern_id As Integer
 
         ' Each block takes the text before the next tab and drops it and the tab from the rest.
         ' InStr is 1-based, so for "AB" & vbTab & "C" intPos is 3, the field is "AB" and the rest
         ' is "C". Once a field has no tab after it, every later block leaves its field at the
         ' default.
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                str_sat_name = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                str_beam_name = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                str_beam_name = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                str_emi_rcp = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
-            If intPos = 0 Then
-                str_e_r = ""
-            Else
-                str_e_r = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
-            End If
-        End If
-
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
                 tmp_gain = ""
             Else
-                tmp_gain = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                tmp_gain = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                str_status = ""
+                tmp_dgso = ""
             Else
-                str_status = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                tmp_dgso = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                int_ant_id = 0
+                str_stn_cls = ""
             Else
-                int_ant_id = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                str_stn_cls = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                int_gain = 0
+                dbl_freq_min = 0
             Else
-                int_gain = Trim(orgiValue.Substring(0, intPos - 1))
-                orgiValue = orgiValue.Substring(intPos)
+                dbl_freq_min = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                int_acode = Nothing
+                dbl_freq_max = 0
             Else
-                ' A blank pattern code is stored as Nothing rather than 0, so the cell stays
-                ' empty.
-                If Trim(orgiValue.Substring(0, intPos - 1)) = "" Then
-                    int_acode = Nothing
+                dbl_freq_max = Trim(origValue.Substring(0, intPos - 1))
+                origValue = origValue.Substring(intPos)
+            End If
+        End If
+
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
+            If intPos = 0 Then
+                int_noise_t = Nothing
+            Else
+                ' A blank noise temperature is stored as Nothing rather than 0, so the cell
+                ' stays empty.
+                If Trim(origValue.Substring(0, intPos - 1)) = "" Then
+                    int_noise_t = Nothing
                 Else
-                    int_acode = CInt(Trim(orgiValue.Substring(0, intPos - 1)))
+                    int_noise_t = CInt(Trim(origValue.Substring(0, intPos - 1)))
                 End If
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                tmp_acode = ""
+                tmp_pwr_ds_max = ""
             Else
-                tmp_acode = Trim(orgiValue.Substring(0, intPos - 1)) & ""
-                orgiValue = orgiValue.Substring(intPos)
+                tmp_pwr_ds_max = Trim(origValue.Substring(0, intPos - 1)) & ""
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        ' These five fields are only skipped, so that the trailing text lines up with the row id.
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        ' These five fields are only skipped, so that the trailing text lines up with the pattern id.
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then
-                orgiValue = orgiValue.Substring(intPos)
+                origValue = origValue.Substring(intPos)
             End If
         End If
 
-        ' The row id is the whole remaining text, whether or not it contains a tab, so CInt fails
-        ' if anything non-numeric follows it.
-        If Not orgiValue = "" Then
-            intPos = InStr(orgiValue, vbTab)
+        ' The pattern id is the whole remaining text, whether or not it contains a tab, so CInt
+        ' fails if anything non-numeric follows it.
+        If Not origValue = "" Then
+            intPos = InStr(origValue, vbTab)
             If intPos = 0 Then
-                lngRowId = CInt(orgiValue)
+                int_pattern_id = CInt(origValue)
             Else
-                lngRowId = CInt(orgiValue)
+                int_pattern_id = CInt(origValue)
             End If
         End If
 
         ' The row is written only when the first field was found. A clipboard with no tab leaves
         ' the row unchanged.
-        If Not str_sat_name = "" Then
-            DataGridView2.CurrentRow.Cells(0).Value = str_sat_name
-            DataGridView2.CurrentRow.Cells(1).Value = str_beam_name
-            DataGridView2.CurrentRow.Cells(2).Value = AsNumber(str_e_r)
-            DataGridView2.CurrentRow.Cells(3).Value = AsNumber(tmp_gain)
-            DataGridView2.CurrentRow.Cells(4).Value = str_status
-            DataGridView2.CurrentRow.Cells(5).Value = int_ant_id
-            DataGridView2.CurrentRow.Cells(6).Value = int_gain
-            DataGridView2.CurrentRow.Cells(7).Value = int_acode
-            DataGridView2.CurrentRow.Cells(8).Value = AsNumber(tmp_acode)
-            DataGridView2.CurrentRow.Cells(15).Value = lngRowId
+        If Not str_beam_name = "" Then
+            DataGridView2.CurrentRow.Cells(0).Value = str_beam_name
+            DataGridView2.CurrentRow.Cells(1).Value = str_emi_rcp
+            DataGridView2.CurrentRow.Cells(2).Value = AsNumber(tmp_gain)
+            DataGridView2.CurrentRow.Cells(3).Value = AsNumber(tmp_dgso)
+            DataGridView2.CurrentRow.Cells(4).Value = str_stn_cls
+            DataGridView2.CurrentRow.Cells(5).Value = dbl_freq_min
+            DataGridView2.CurrentRow.Cells(6).Value = dbl_freq_max
+            DataGridView2.CurrentRow.Cells(7).Value = int_noise_t
+            DataGridView2.CurrentRow.Cells(8).Value = AsNumber(tmp_pwr_ds_max)
+            DataGridView2.CurrentRow.Cells(15).Value = int_pattern_id
         End If
 
         ' The grid was written cell by cell, so the binding source is reset to show those values.
@@ -210,20 +206,16 @@ Partial Public Class ListDetails
     Private Sub PastehorelevFromClipBoard()
         Dim vRows() As String
         Dim vCells() As String
-        Dim int_azm_fr As Integer
-        Dim flt_azm_fr, flt_elev_min As Single
-        Dim str_ag As String
-        Dim rowCount As Integer
+        Dim int_row_no As Integer
+        Dim flt_azm, flt_elev_ang As Single
+        Dim str_hor_dist As String
         Dim i As Integer
         Dim int_currentrow As Integer
-        Dim lngCell As Integer
         Dim strData As String
         int_currentrow = Me.DataGridView1.Rows.GetLastRow(DataGridViewElementStates.Selected)
-        str_ag = ""
+        str_hor_dist = ""
         strData = My.Computer.Clipboard.GetText
         vRows = Split(Replace(strData, vbCrLf, vbLf), vbLf)
-
-        vCells = Split(vRows(lngCell), vbTab)
 
         For i = 0 To UBound(vRows)
             vCells = Split(vRows(i), vbTab)
@@ -232,19 +224,19 @@ Partial Public Class ListDetails
             If Not vCells(0) = "" Then
                 ' The first cell is converted but not stored. A non-numeric value there still
                 ' stops the paste.
-                int_azm_fr = CInt(vCells(0))
-                flt_azm_fr = CSng(vCells(1))
-                flt_elev_min = CSng(vCells(2))
-                str_ag = vCells(3)
+                int_row_no = CInt(vCells(0))
+                flt_azm = CSng(vCells(1))
+                flt_elev_ang = CSng(vCells(2))
+                str_hor_dist = vCells(3)
                 HorElevsBindingSource.ResetBindings(True)
                 ' When the next row would fall one past the list, a row is appended so the write
                 ' has a target.
                 If int_currentrow = HorElevsBindingSource.Count Then
                     HorElevsBindingSource.AddNew()
                 End If
-                DataGridView1.Rows(int_currentrow).Cells(1).Value = flt_azm_fr
-                DataGridView1.Rows(int_currentrow).Cells(2).Value = flt_elev_min
-                DataGridView1.Rows(int_currentrow).Cells(3).Value = AsNumber(str_ag)
+                DataGridView1.Rows(int_currentrow).Cells(1).Value = flt_azm
+                DataGridView1.Rows(int_currentrow).Cells(2).Value = flt_elev_ang
+                DataGridView1.Rows(int_currentrow).Cells(3).Value = AsNumber(str_hor_dist)
 
                 int_currentrow = int_currentrow + 1
 
@@ -261,31 +253,26 @@ Partial Public Class ListDetails
     Private Sub PasteantelevFromClipBoard()
         Dim vRows() As String
         Dim vCells() As String
-        Dim int_azm_fr As Integer
-        Dim flt_gain_e As Double
-        Dim flt_elev_e, flt_azm_e As Single
-        Dim str_beam_a As String
+        Dim int_row_no As Integer
+        Dim flt_azm_e As Double
+        Dim flt_elev_e As Single
         Dim rowCount As Integer
         Dim i As Integer
         Dim int_currentrow As Integer
-        Dim lngCell As Integer
         Dim strData As String
         int_currentrow = Me.DataGridView3.Rows.GetFirstRow(DataGridViewElementStates.Selected)
-        str_beam_a = ""
 
         rowCount = DataGridView3.CurrentRow.Index
 
         strData = My.Computer.Clipboard.GetText
         vRows = Split(Replace(strData, vbCrLf, vbLf), vbLf)
 
-        vCells = Split(vRows(lngCell), vbTab)
-
         For i = 0 To UBound(vRows)
             vCells = Split(vRows(i), vbTab)
             If Not vCells(0) = "" Then
-                int_azm_fr = CInt(vCells(0))
+                int_row_no = CInt(vCells(0))
 
-                flt_gain_e = CSng(vCells(1))
+                flt_azm_e = CSng(vCells(1))
                 flt_elev_e = CSng(vCells(2))
 
 
@@ -294,7 +281,7 @@ Partial Public Class ListDetails
                     EantElevsBindingSource.AddNew()
                 End If
 
-                DataGridView3.Rows(int_currentrow).Cells(1).Value = flt_gain_e
+                DataGridView3.Rows(int_currentrow).Cells(1).Value = flt_azm_e
 
                 DataGridView3.Rows(int_currentrow).Cells(2).Value = flt_elev_e
 
@@ -314,21 +301,17 @@ Partial Public Class ListDetails
         If deletekey_eant Is Nothing Then Exit Sub
         Dim db As New e_antDataAccess
         Dim ubtRowCount As Integer
-        Dim g As String
+        Dim beam_name As String
         Dim e_r As String
-        Dim ds As DataSet
         Dim p As Integer
-        Dim acode As Integer
-        Dim horelev As String
-        Dim rowcount As Integer
+        Dim grp_id As Integer
         ubtRowCount = UBound(deletekey_grp)
-        Dim i As Integer
 
         For p = 0 To ubtRowCount - 1
             If Not (deletekey_eant(p) Is Nothing) And Not deletekey_eant(p).ToString = "" Then
                 e_r = deletekey_eant(p).ToString.Substring(0, 1)
-                g = deletekey_eant(p).ToString.Substring(1, deletekey_eant(p).ToString.Length - 1)
-                acode = deletekey_grp(p)
+                beam_name = deletekey_eant(p).ToString.Substring(1, deletekey_eant(p).ToString.Length - 1)
+                grp_id = deletekey_grp(p)
                 ' In a what-if study the deletes go to the clone database rather than the main
                 ' one.
                 If MainForm.whatifstudy Then
@@ -337,17 +320,17 @@ Partial Public Class ListDetails
                     db._dbName = MainForm.dbname
                 End If
                 db.ntc_id = MainForm.ntc_id
-                db.DeleteGrp(g, e_r, acode)
+                db.DeleteGrp(beam_name, e_r, grp_id)
                 ' The group is deleted first, so this call sees the antenna after its group is
                 ' gone.
-                db.DeleteEmptyEAnt(g, e_r)
+                db.DeleteEmptyEAnt(beam_name, e_r)
             End If
         Next
         ' Clearing the queue stops a later call from deleting the same groups again.
         deletekey_eant = Nothing
 
     End Sub
-    Private Sub EstnsBindingSoruce_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles EstnsBindingSource.AddingNew
+    Private Sub EstnsBindingSource_AddingNew(ByVal sender As Object, ByVal e As System.ComponentModel.AddingNewEventArgs) Handles EstnsBindingSource.AddingNew
     End Sub
     Private Sub Txtstn_name_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txtstn_name.TextChanged
 
@@ -459,7 +442,6 @@ Partial Public Class ListDetails
         c_p_grid = 2
         If e.KeyCode = Keys.V And e.Control Then
             PasteitFromClipBoard()
-            Dim success As String = "Y"
             EantsBindingSource.AllowNew = False
         End If
     End Sub
@@ -468,7 +450,7 @@ Partial Public Class ListDetails
     Private Sub DataGridView2_RowsAdded(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles DataGridView2.RowsAdded
     End Sub
     ''' <summary>
-    ''' New rows are allowed only after a row with an antenna id and no error text. A Nothing cell
+    ''' New rows are allowed only after a row with a beam name and no error text. A Nothing cell
     ''' compares equal to "" in VB, so an empty row blocks adding.
     ''' </summary>
     Private Sub DataGridView2_RowValidated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.RowValidated
@@ -482,27 +464,27 @@ Partial Public Class ListDetails
     End Sub
     ''' <summary>
     ''' A conflict only shows a message. e.Cancel is not set, so the row still commits. The check
-    ''' needs both the antenna id and the E/R indicator, and it runs only when the grid has more
+    ''' needs both the beam name and the E/R indicator, and it runs only when the grid has more
     ''' than one row.
     ''' </summary>
     Private Sub DataGridView2_RowValidating(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView2.RowValidating
         Dim gain As String
-        Dim er As String = ""
-        Dim acode As Integer
+        Dim sdgso As String = ""
+        Dim pattern_id As Integer
         If IsLoading Then Exit Sub
-        Dim antid As String = CStr(Me.DataGridView2.CurrentRow.Cells(0).Value & "")
-        Dim emmpty As String = CStr(Me.DataGridView2.CurrentRow.Cells(1).Value & "")
-        If Not (antid = "") And Not (emmpty = "") Then
+        Dim beam_name As String = Me.DataGridView2.CurrentRow.Cells(0).Value & ""
+        Dim emi_rcp As String = Me.DataGridView2.CurrentRow.Cells(1).Value & ""
+        If Not (beam_name = "") And Not (emi_rcp = "") Then
             gain = CStr(Me.DataGridView2.CurrentRow.Cells(2).Value)
-            er = CStr(Me.DataGridView2.CurrentRow.Cells(3).Value)
-            acode = CInt(Me.DataGridView2.CurrentRow.Cells(15).Value)
+            sdgso = CStr(Me.DataGridView2.CurrentRow.Cells(3).Value)
+            pattern_id = CInt(Me.DataGridView2.CurrentRow.Cells(15).Value)
             If Me.DataGridView2.RowCount > 1 Then
-                If AreBeamCharsdifferent(antid, emmpty, er, gain, acode, e.RowIndex) Then
-                    If emmpty = "E" Then
-                        MessageBox.Show("Another row for Emitting Antenna " & antid & " exists with a different gain or antenna pattern.  " & vbCr & _
+                If AreBeamCharsdifferent(beam_name, emi_rcp, sdgso, gain, pattern_id, e.RowIndex) Then
+                    If emi_rcp = "E" Then
+                        MessageBox.Show("Another row for Emitting Antenna " & beam_name & " exists with a different gain or antenna pattern.  " & vbCr & _
                       "Please ensure that the gain and antenna pattern for an antenna are the same.")
                     Else
-                        MessageBox.Show("Another row for Receiving Antenna " & antid & " exists with a different gain or antenna pattern.  " & vbCr & _
+                        MessageBox.Show("Another row for Receiving Antenna " & beam_name & " exists with a different gain or antenna pattern.  " & vbCr & _
                                       "Please ensure that the gain and antenna pattern for an antenna are the same.")
 
                     End If
@@ -520,7 +502,6 @@ Partial Public Class ListDetails
     Private Sub DataGridView2_UserAddedRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DataGridView2.UserAddedRow
     End Sub
     Private Sub DataGridView2_UserDeletedRow(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles DataGridView2.UserDeletedRow
-        Dim success As String = "Y"
     End Sub
 
     Private Sub DataGridView2_UserDeletingRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowCancelEventArgs) Handles DataGridView2.UserDeletingRow
@@ -604,7 +585,6 @@ Partial Public Class ListDetails
         MessageBox.Show("Invalid input - " & e.Exception.Message)
     End Sub
     Private Sub DataGridView1_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.DataSourceChanged
-        Dim success As String = ""
 
     End Sub
     Private Sub DataGridView1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
@@ -636,7 +616,6 @@ Partial Public Class ListDetails
 
     End Sub
     Private Sub EstnsBindingSource_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.BindingManagerDataErrorEventArgs) Handles EstnsBindingSource.DataError
-        Dim success As String = "A"
 
     End Sub
     Private Sub EstnsBindingSource_ListChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs) Handles EstnsBindingSource.ListChanged
@@ -647,7 +626,7 @@ Partial Public Class ListDetails
 
     End Sub
 
-    Private Sub DVDDetailsPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles DVDDetailsPanel.Paint
+    Private Sub DetailsPanel_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles DetailsPanel.Paint
 
     End Sub
 

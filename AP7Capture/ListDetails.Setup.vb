@@ -1,4 +1,3 @@
-Imports MiveLia.DataAccess.AP7Data_v8
 Imports System.Data.SqlClient
 
 Partial Public Class ListDetails

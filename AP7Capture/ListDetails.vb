@@ -2,7 +2,6 @@ Imports System.Data
 Imports System.Data.OleDb
 Imports System.Collections.Generic
 Imports System.ComponentModel
-Imports ITU.DigitalTerrestrialTV.DataAccess
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class ListDetails
@@ -65,10 +64,10 @@ Partial Public Class ListDetails
     Friend WithEvents NoisetDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents PwrdsmaxDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     ''' <summary>
-    ''' This column is a button column despite its name, so its cells raise CellContentClick when
-    ''' pressed instead of accepting typed text.
+    ''' A button column: its cells raise CellContentClick when pressed instead of accepting typed
+    ''' text.
     ''' </summary>
-    Friend WithEvents PatternDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents PatternDataGridViewButtonColumn As System.Windows.Forms.DataGridViewButtonColumn
     Friend WithEvents CoefaDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CoefbDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CoefcDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
