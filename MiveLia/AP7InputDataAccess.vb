@@ -61,7 +61,6 @@ Public Class AP7InputDataAccess
 
     Public Function SelectAll() As e_stns
         Dim thed_rcv As Date
-        Dim thisitem As e_stn
         Dim iTU_stations As New e_stns
         Dim ntcrow As DataRow
         Dim thecommand As New OleDbCommand
@@ -127,16 +126,12 @@ Public Class AP7InputDataAccess
 
     Public Function SelectOne() As e_stns
         Dim thed_rcv As Date
-        Dim thisitem As e_stn
         Dim iTU_stations As New e_stns
         Dim ntcrow As DataRow
         Dim thecommand As New OleDbCommand
         Dim thedal As msAccessDal
         Dim thedataset As DataSet
-        Dim errormessage As String
         Dim thistable As New DataTable
-        Dim myrow As DataRow
-        Dim mae As Exception
 
         With thecommand
             .CommandType = CommandType.Text
@@ -155,8 +150,7 @@ Public Class AP7InputDataAccess
         Try
             thedal.OpenConnection(_dbName)
         Catch ex As Exception
-            mae = ex
-            Throw mae
+            Throw ex
         End Try
         'Run command and return a dataset with the results
         thedataset = thedal.ExecuteQuery(thecommand, _dbName)
@@ -230,8 +224,7 @@ Public Class AP7InputDataAccess
         ret = mydal.ExecuteNonQuery(comm)
         UpdateNotice(Item, mydal)
         If IsDate(Item.d_rcv) Then
-            d_rcv = CType(Item.d_rcv, Date)
-            sd_rcv = Item.d_rcv.ToString
+            d_rcv = Item.d_rcv
             sd_rcv = "#" & d_rcv.Month & "/" & d_rcv.Day & "/" & d_rcv.Year & "#"
         Else
             sd_rcv = "#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#"
@@ -264,8 +257,7 @@ Public Class AP7InputDataAccess
         Dim sd_rcv As String
 
         If IsDate(item.d_rcv) Then
-            d_rcv = CType(item.d_rcv, Date)
-            sd_rcv = item.d_rcv.ToString
+            d_rcv = item.d_rcv
             sd_rcv = "#" & d_rcv.Month & "/" & d_rcv.Day & "/" & d_rcv.Year & "#"
         Else
             sd_rcv = "#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#"
@@ -316,11 +308,10 @@ Public Class AP7InputDataAccess
     End Function
 
     Public Function InsertOne(Item As e_stn, mydal As msAccessDal) As Boolean
-        Dim laname As String
+        Dim ntc_type As String
         Dim thecomm As OleDbCommand
         Dim ret As Boolean
         Dim snormd_rcv As String
-        Dim act_code As String
         Dim newntc_id As Integer
         Dim sorg As String
 
@@ -352,9 +343,9 @@ Public Class AP7InputDataAccess
 
         InsertNotice(Item, mydal)
 
-        laname = Item.ntc_type & ""
-        If laname = "" Then
-            laname = "S"
+        ntc_type = Item.ntc_type & ""
+        If ntc_type = "" Then
+            ntc_type = "S"
         End If
         snormd_rcv = "#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#"
         If Item.ntwk_org = "" Then
@@ -367,7 +358,7 @@ Public Class AP7InputDataAccess
             .CommandText = "insert into com_el (ntc_id, stn_name, ctry, d_rcv, act_code, " &
                 " adm, ntwk_org, ntc_type, ntf_rsn, prov, st_cur, sat_name, long_nom, long_dec, lat_dec) " &
                 "values (" & newntc_id & ", '" & SqlText(Item.stn_name) & "', " & sctry & ", " & snormd_rcv & ", 'A', '" & SqlText(Item.adm) & "', " &
-                sorg & ", '" & SqlText(laname) & "', 'D', '9.17', '01', '" & SqlText(Item.sat_name) & "', " & slong_nom & ", " & slong_dec & ", " & slat_dec & ")"
+                sorg & ", '" & SqlText(ntc_type) & "', 'D', '9.17', '01', '" & SqlText(Item.sat_name) & "', " & slong_nom & ", " & slong_dec & ", " & slat_dec & ")"
         End With
         ret = mydal.ExecuteNonQuery(thecomm)
         Return ret
@@ -376,13 +367,13 @@ Public Class AP7InputDataAccess
     Private Function InsertNotice(Item As e_stn, mydal As msAccessDal) As Boolean
         Dim snormd_rcv As String
         Dim thecomm As OleDbCommand
-        Dim laname As String
+        Dim ntc_type As String
         Dim ret As Boolean
         Dim sorg As String
 
-        laname = Item.ntc_type & ""
-        If laname = "" Then
-            laname = "S"
+        ntc_type = Item.ntc_type & ""
+        If ntc_type = "" Then
+            ntc_type = "S"
         End If
         snormd_rcv = "#" & Date.Today.Month & "/" & Date.Today.Day & "/" & Date.Today.Year & "#"
         If Item.ntwk_org = "" Then
@@ -395,7 +386,7 @@ Public Class AP7InputDataAccess
             .CommandType = CommandType.Text
             .CommandText = "insert into notice (ntc_id, adm, ntwk_org, ntc_type, ntf_rsn, prov, st_cur, " &
                 " d_rcv, d_st_cur, act_code, ntf_occurs, f_int_ext) " &
-                "values (" & _ntc_id & ", '" & SqlText(Item.adm) & "', " & sorg & ", '" & SqlText(laname) & "', 'D', '9.17', '01', " & snormd_rcv & ", " & snormd_rcv & ", 'A', 'F', 'E')"
+                "values (" & _ntc_id & ", '" & SqlText(Item.adm) & "', " & sorg & ", '" & SqlText(ntc_type) & "', 'D', '9.17', '01', " & snormd_rcv & ", " & snormd_rcv & ", 'A', 'F', 'E')"
         End With
         ret = mydal.ExecuteNonQuery(thecomm)
         Return ret
@@ -434,14 +425,12 @@ Public Class AP7InputDataAccess
         Dim comm As String
         Dim vers_no As Int32 = 0
         Dim ret As Boolean = False
-        Dim mae As Exception
 
         thedal = New msAccessDal
         Try
             thedal.OpenConnection(_dbName)
         Catch ex As Exception
-            mae = ex
-            Throw mae
+            Throw ex
         End Try
 
         comm = "select version_no from srs_ooak"
@@ -612,10 +601,6 @@ Public Class AP7InputDataAccess
     End Function
 
     Private Sub MoveDatatoStringVariables(Item As e_stn)
-        Dim strNull As String
-
-        strNull = "#"
-
         If Item.azm_fr Is Nothing Then
             sazm_fr = "Null"
         Else

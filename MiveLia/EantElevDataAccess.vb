@@ -152,7 +152,6 @@ Public Class EantElevDataAccess
     ''' follow.
     ''' </summary>
     Public Function DeleteAll(ByVal mydal As msAccessDal) As Boolean
-        Dim result As Boolean
         Dim myCommand As New OleDb.OleDbCommand
         With myCommand
             .CommandType = CommandType.Text

@@ -114,12 +114,12 @@ Public Class msAccessDal
             Return myDataSet
         End If
 
-        Dim InventoryAdapter = New OleDbDataAdapter(sqlstring1, _mycn)
-        Dim customersAdapter = New OleDbDataAdapter(sqlstring2, _mycn)
+        Dim eantAdapter = New OleDbDataAdapter(sqlstring1, _mycn)
+        Dim groupAdapter = New OleDbDataAdapter(sqlstring2, _mycn)
 
 
-        InventoryAdapter.Fill(myDataSet, "e_ant")
-        customersAdapter.Fill(myDataSet, "group")
+        eantAdapter.Fill(myDataSet, "e_ant")
+        groupAdapter.Fill(myDataSet, "group")
         Return myDataSet
 
     End Function

@@ -545,8 +545,8 @@ Public Class e_antDataAccess
         Dim sFOld As String = Item.freq_min.ToString
         Dim sF As String = sFOld.Replace(",", ".")
 
-        Dim sToldld As String = Item.freq_max.ToString
-        Dim sTo As String = sToldld.Replace(",", ".")
+        Dim sToOld As String = Item.freq_max.ToString
+        Dim sTo As String = sToOld.Replace(",", ".")
 
         Dim bdwdth As String
         ' A bandwidth of 0 is stored as NULL, and SelectAll reads NULL back as 0.

@@ -51,12 +51,12 @@ Public Class e_ant_elev
         End If
         ' State moves only out of Unchanged, so Added and Deleted records keep their state through
         ' later edits. Deleted always takes over.
-        If EntityState = EntityState.Unchanged Then
+        If EntityState = EntityStateEnum.Unchanged Then
             EntityState = dataState
         End If
         'Never set EntityStatus to unchanged here. 
 
-        If EntityState = EntityState.Added Then
+        If EntityState = EntityStateEnum.Added Then
 
         End If
 
