@@ -93,7 +93,7 @@ Public Class Dialog1
         OpenFileDialog1.CheckFileExists = False
 
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            filnam = OpenFileDialog1.FileName.ToString()
+            filnam = OpenFileDialog1.FileName
         End If
         'Si un fichier est selectionné '
         If filnam <> "" Then

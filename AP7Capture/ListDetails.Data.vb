@@ -273,7 +273,7 @@ Partial Public Class ListDetails
         OpenFileDialog1.CheckFileExists = False
 
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            thefilename = OpenFileDialog1.FileName.ToString()
+            thefilename = OpenFileDialog1.FileName
         End If
 
         If thefilename <> "" Then

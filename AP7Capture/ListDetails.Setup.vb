@@ -94,13 +94,11 @@ Partial Public Class ListDetails
     ''' settings.
     ''' </summary>
     Private Function GetrefdbName() As String
-        Dim TempStr As String
         ' read from app.settings
         Dim appsettings As System.Collections.Specialized.NameValueCollection
         appsettings = System.Configuration.ConfigurationManager.AppSettings
         ' The refdbName key must be present in the application settings. Get returns Nothing for a
         ' missing key, the ToString call then throws, and the control cannot be constructed.
-        TempStr = appsettings.Get("refdbName").ToString()
-        Return TempStr
+        Return appsettings.Get("refdbName").ToString()
     End Function
 End Class

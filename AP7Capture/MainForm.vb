@@ -256,7 +256,7 @@ Public Class MainForm
     ''' drop the name they gave.
     ''' </summary>
     Public Function CreateNewMdb(ByVal newdbname As String) As Boolean
-        Dim ms As String
+        Dim emptydbname As String
         ' determine if a file has an .mdb extension
         If InStr(1, newdbname, ".mdb", CompareMethod.Text) <> 0 Then
             ' then its ok.
@@ -265,10 +265,10 @@ Public Class MainForm
             newdbname = newdbname & ".mdb"
         End If
 
-        ms = ConfigurationManager.AppSettings.Get("EmptyDBV8").ToString
+        emptydbname = ConfigurationManager.AppSettings.Get("EmptyDBV8").ToString
 
         Try
-            FileCopy(ms, newdbname)
+            FileCopy(emptydbname, newdbname)
         Catch ex As Exception
             MessageBox.Show("Failed creating new database: " & newdbname & ControlChars.NewLine & ex.Message)
             Return False

@@ -504,26 +504,6 @@ Partial Class SearchOnline
     Friend WithEvents lblresults As System.Windows.Forms.Label
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents btndetails As System.Windows.Forms.Button
-    Friend WithEvents DataGridViewTextBoxColumn19 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn20 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn24 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn25 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn26 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Title As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ReleasedDate As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Directors As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Rating As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Actors As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents RunningTime As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Description As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents UPC As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ImageUrl As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents WebPageUrl As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents btnwhatif As System.Windows.Forms.Button
     Friend WithEvents EstnsBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents btnNew As System.Windows.Forms.Button

@@ -3,7 +3,7 @@ Imports MiveLia
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' The data jobs through MiveLia's own classes, as the program calls them, on copies of the
+''' The data work through MiveLia's own classes, as the program calls them, on copies of the
 ''' empty version-8 database and on the tests' reference database.
 ''' </summary>
 Public Class DataAccessTests

@@ -2,8 +2,8 @@ Imports AP7Capture
 Imports MiveLia
 
 ''' <summary>
-''' The jobs from the program's start: the default MainForm instance, shown under Xvfb, with its
-''' station list and detail view, driven through their buttons, menus and grids.
+''' What the user does from the program's start: the default MainForm instance, shown under
+''' Xvfb, with its station list and detail view, driven through their buttons, menus and grids.
 ''' </summary>
 Public Class ProgramTests
     Private ReadOnly file As String = Db.NewDatabase()
