@@ -21,7 +21,7 @@ Public Class e_ant
     ' Error handling provides feedback to the user when validation
     'and other errors occur during the update of the database.
 
-    Private Overloads ReadOnly Property Error1() As String Implements System.ComponentModel.IDataErrorInfo.Error
+    Private ReadOnly Property [Error]() As String Implements System.ComponentModel.IDataErrorInfo.Error
         Get
             ' Error handling omitted for clarity. 
             If _beam_name = "" Or emi_rcp = "" Then

@@ -110,7 +110,7 @@ Public Class e_ant_elev
     ' Error handling provides feedback to the user when validation
     'and other errors occur during the update of the database.
 
-    Private Overloads ReadOnly Property Error1() As String Implements System.ComponentModel.IDataErrorInfo.Error
+    Private ReadOnly Property [Error]() As String Implements System.ComponentModel.IDataErrorInfo.Error
         Get
             ' Error handling omitted for clarity. 
             If _azm Is Nothing Or _elev_ang Is Nothing Then
