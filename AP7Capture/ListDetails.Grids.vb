@@ -121,7 +121,8 @@ Partial Public Class ListDetails
             End If
         End If
 
-        ' These five fields are only skipped, so that the trailing text lines up with the pattern id.
+        ' These five fields are only skipped, so that the trailing text lines up with the pattern
+        ' id.
         If Not origValue = "" Then
             intPos = InStr(origValue, vbTab)
             If Not intPos = 0 Then

@@ -44,7 +44,7 @@ Partial Public Class ListDetails
         ' does not move it.
         OpenFileDialog1.RestoreDirectory = True
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            MainForm.dbname = OpenFileDialog1.FileName.ToString
+            MainForm.dbname = OpenFileDialog1.FileName
         End If
         ' This runs whether or not a file was chosen. On cancel, MainForm.dbname keeps its earlier
         ' path.

@@ -301,7 +301,7 @@ Public Class MainForm
 
         ' On Cancel, nothing is done and _dbname keeps the database already open.
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            _dbname = OpenFileDialog1.FileName.ToString
+            _dbname = OpenFileDialog1.FileName
         Else
             Return
         End If

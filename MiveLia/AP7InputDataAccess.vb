@@ -147,11 +147,7 @@ Public Class AP7InputDataAccess
                            "where e_stn.ntc_id = " & _ntc_id
         End With
         thedal = New msAccessDal
-        Try
-            thedal.OpenConnection(_dbName)
-        Catch ex As Exception
-            Throw ex
-        End Try
+        thedal.OpenConnection(_dbName)
         'Run command and return a dataset with the results
         thedataset = thedal.ExecuteQuery(thecommand, _dbName)
         thedal.CloseConnection()
@@ -427,11 +423,7 @@ Public Class AP7InputDataAccess
         Dim ret As Boolean = False
 
         thedal = New msAccessDal
-        Try
-            thedal.OpenConnection(_dbName)
-        Catch ex As Exception
-            Throw ex
-        End Try
+        thedal.OpenConnection(_dbName)
 
         comm = "select version_no from srs_ooak"
         Try
